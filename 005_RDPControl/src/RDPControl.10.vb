@@ -1,0 +1,5 @@
+Imports awlwlib
+Imports rdpimport
+Imports System.Windows.Forms
+Imports System.Windows.Forms.Control
+Imports System.Net.Sockets

@@ -1,0 +1,56 @@
+Partial Class RDPControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents ButtonImport As System.Windows.Forms.Button
+    Friend WithEvents ButtonCancelConnection As System.Windows.Forms.Button
+    Friend WithEvents ButtonInfo As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxDevices As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxClipboard As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioButton32Bit As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonFitToAppWindow As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBoxAllow As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxDesktopComposition As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxFontSmoothing As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxAutoReconnect As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxRedial As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBoxSecurity As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxTSGateway As System.Windows.Forms.GroupBox
+    Friend WithEvents TextBoxTSGatewayServer As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxAutoDetectTSGateway As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxUseTSGateway As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxBypassTSGateway As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPagePrograms As System.Windows.Forms.TabPage
+    Friend WithEvents TextBoxProgramFolder As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxProgramPath As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBoxProgramStart As System.Windows.Forms.CheckBox
+    Friend WithEvents PanelConnecting As System.Windows.Forms.Panel
+    Friend WithEvents ProgressBarConnecting As System.Windows.Forms.ProgressBar
+    Friend WithEvents LabelConnecting As System.Windows.Forms.Label
+    Friend WithEvents PanelCoverAxControl As System.Windows.Forms.Panel
+    Friend WithEvents ButtonCloseTab As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelectDrives As System.Windows.Forms.Button
+    Friend WithEvents ButtonSelectDevices As System.Windows.Forms.Button
+    Friend WithEvents CheckBoxDisableCompression As System.Windows.Forms.CheckBox
+    Friend WithEvents PanelRedialing As System.Windows.Forms.Panel
+    Friend WithEvents LabelRedialLastResult As System.Windows.Forms.Label
+    Friend WithEvents ButtonCancelRedial As System.Windows.Forms.Button
+    Friend WithEvents LabelRedialCount As System.Windows.Forms.Label
+    Friend WithEvents TimerRedial As System.Windows.Forms.Timer
+    Friend WithEvents PanelDisconnecting As System.Windows.Forms.Panel
+    Friend WithEvents LabelDisconnecting As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxEnableNetworkLevelAuthentication As System.Windows.Forms.CheckBox
+    Friend WithEvents TimerErrorBlink As System.Windows.Forms.Timer
+    Friend WithEvents ToolTipMain As System.Windows.Forms.ToolTip
+    Friend WithEvents MultilabelLogonPage As NorveTec.LightweightControls.Multilabel
+    Friend WithEvents MultilabelDisplay As NorveTec.LightweightControls.Multilabel
+    Friend WithEvents MultilabelShell As NorveTec.LightweightControls.Multilabel
+    Friend WithEvents MultilabelAdvanced As NorveTec.LightweightControls.Multilabel
+    Friend WithEvents MultilabelConnectTo As NorveTec.LightweightControls.Multilabel
+    Friend WithEvents ContextMenuStripScreenCapture As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents CONTEXTScreenCaptureEntireRemoteDesktopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CONTEXTScreenCaptureRegionOfRemoteDesktopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusBarRDP As NorveTec.LightweightControls.StatusBar
+    Friend WithEvents ContextMenuStripMainMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SaveToFavoritesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScreenCaptureEntireDesktopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
