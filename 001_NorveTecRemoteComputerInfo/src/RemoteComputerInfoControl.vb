@@ -1,5 +1,6 @@
 Imports System.Threading
 Imports System.Net
+Imports Security = System.Security
 Imports System.Net.Sockets
 Imports System.Net.NetworkInformation
 Imports rdinfoapi.RDInfo
