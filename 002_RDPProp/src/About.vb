@@ -17,4 +17,9 @@ Public Class About
         ToolTip1.Show("http://www.homepage.example", Me.LinkLabelHomePage)
 
     End Sub
+
+    Private Sub ButtonOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonOK.Click
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
 End Class

@@ -8,6 +8,8 @@ Public Class Enums
         Custom = 0
         RDPAutomatic = 1
         FitAppWindow = 2
+        ' A profile used as a mask (SetValuesToNullForMasking) holds 0 for "not specified".
+        DisplayNotSpecified = 0
     End Enum
 
     ''' <summary>
@@ -20,6 +22,7 @@ Public Class Enums
         SixteenBit = 16
         TwentyFourBit = 24
         ThirtyTwoBit = 32
+        ColorDepthNotSpecified = 0
     End Enum
 
     ''' <summary>
@@ -29,24 +32,28 @@ Public Class Enums
         RedirectToClient
         PlayAtRemote
         DisableSound
+        AudioRedirectionNotSpecified = 0
     End Enum
 
     Public Enum RDPKeyboardHookMode
         OnlyLocal
         AlwaysRemote
         Remote_FullScreenOnly
+        HookModeNotSpecified = 0
     End Enum
 
     Public Enum RDPAuthLevel
         None = 0
         [Require] = 1
         Attempt = 2
+        RDPAuthNotSpecified = 0
     End Enum
 
     Public Enum TSGatewayLogonMethod
         SelectLater = 0
         NTLM = 1
         SmartCard = 2
+        TSGatewayLogonNotSpecified = 0
     End Enum
 
     ''' <summary>
@@ -59,6 +66,10 @@ Public Class Enums
         AX4 = 4
         AX5 = 5
         AX6 = 6
+        ''' <summary>A client newer than AX6 (6.1), which describes its own disconnect reasons.</summary>
+        RDP_6_1 = 7
+        ''' <summary>No client (the property editor): no version test holds anything back.</summary>
+        RDPVersionNotSpecified = Integer.MaxValue
     End Enum
 
     Public Enum RDPConnectionState

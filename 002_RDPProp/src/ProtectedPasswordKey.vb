@@ -43,11 +43,10 @@ Public Class ProtectedPasswordKey
     End Property
 
     Public Shared Function ConvertStringToByteArray(ByVal stringToConvert As String) As Byte()
-        ' Characters above 127 become '?', so this conversion cannot always be reversed.
-        Return (New ASCIIEncoding).GetBytes(stringToConvert)
+        Return (New UTF8Encoding).GetBytes(stringToConvert)
     End Function
 
     Public Shared Function ConvertByteArrayToString(ByVal array() As Byte) As String
-        Return (New ASCIIEncoding).GetString(array)
+        Return (New UTF8Encoding).GetString(array)
     End Function
 End Class

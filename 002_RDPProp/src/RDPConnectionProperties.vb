@@ -19,6 +19,7 @@ Public Class RDPConnectionProperties
         MyBase.New()
         Me.RDPPort = p.RDPPort
         Me.ConnectToConsole = p.ConnectToConsole
+        Me.UseAutoFavoriteNamingForEmptyFavoriteNames = p.UseAutoFavoriteNamingForEmptyFavoriteNames
         ' ServerName is assigned before FavoriteName. While auto naming is on, a blank favorite
         ' name falls back to the server name, so that value has to be in place first.
         Me.ServerName = p.ServerName
@@ -766,22 +767,18 @@ Public Class RDPConnectionProperties
         End Set
     End Property
     ''' <summary>
-    ''' The getter returns a new copy every time. Adding to the returned collection does not change
-    ''' the profile, so the changed list has to be assigned back.
+    ''' The getter returns the profile's own list, which the XML reader fills.
     ''' </summary>
     <XmlElement("resourceDevicesList")> _
     Public Property ResourceDevicesList() As Specialized.StringCollection
         Get
-            Return CopyResourceDevicesList(Me._resourceDevicesList)
+            Return Me._resourceDevicesList
         End Get
         Set(ByVal Value As Specialized.StringCollection)
             ' The items are copied into this profile's own collection, so later changes to Value
             ' do not reach the profile. Assigning Nothing removes the list completely.
             If Value IsNot Nothing Then
-                If Me._resourceDevicesList Is Nothing Then
-                    Me._resourceDevicesList = New Specialized.StringCollection
-                End If
-                Me._resourceDevicesList.Clear()
+                Me._resourceDevicesList = New Specialized.StringCollection
                 Dim s As String
                 For Each s In Value
                     Me._resourceDevicesList.Add(s)
