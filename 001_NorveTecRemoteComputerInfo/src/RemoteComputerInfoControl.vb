@@ -39,6 +39,14 @@ Public Class RemoteComputerInfoControl
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
+        ' The windows the workers update, the hidden panels' too, are made here on the UI thread:
+        ' a window first made by a worker's Invoke belongs to that worker, and later Invokes on it
+        ' would wait forever.
+        Me.CreateControl()
+        For Each hiddenPanel As Control In New Control() {PanelScanning, PanelError, PanelVistaUAC}
+            hiddenPanel.Handle.ToInt64()
+        Next
+
         Try
             ' When the process is already elevated, alternate credentials are not offered. If
             ' detection fails, the link stays visible.
@@ -568,9 +576,10 @@ Public Class RemoteComputerInfoControl
         DisconnectToolStripMenuItem.Enabled = False
         LogOffToolStripMenuItem.Enabled = False
 
-        ' Only a session thread whose state is exactly Running blocks a new listing. The current
-        ' generation number is reused, so the ping thread and network labels keep updating.
-        If _sessionThread Is Nothing OrElse Not _sessionThread.ThreadState = ThreadState.Running Then
+        ' A session thread that is still alive (running or sleeping in the clean-up wait) blocks a
+        ' new listing. The current generation number is reused, so the ping thread and network
+        ' labels keep updating.
+        If _sessionThread Is Nothing OrElse Not _sessionThread.IsAlive Then
             ThreadClearListViewItems(Me.ListViewTSEnumeration, _threadInvokeCount)
             ThreadTSScanPanels(False, True, _threadInvokeCount)
             _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions))

@@ -598,6 +598,7 @@ Public Class PageGroup
                     'This is the last page.  
                     _activePage = Nothing 'can't use ActivePage property because that will enforce something to be active and won't let it be set to nothing
                     _pages.Remove(oldPage)
+                    PanelContent.Controls.Clear()
                     ' Raised after the removal, so handlers see the group without the page.
                     RaiseEvent LastPageRemoved(Me, EventArgs.Empty)
                 End If
@@ -744,6 +745,7 @@ Public Class PageGroup
 
                 'repaint tabs
                 _refocusActiveTabToVisible = True
+                If Not _suppressFocusChangeRefresh Then TimerRepaintTabsNextTick.Start()
             End If
         End Set
     End Property
@@ -1270,5 +1272,155 @@ Public Class PageGroup
         If _curLoadAngleStart2 < 0 Then _curLoadAngleStart2 = 355
         PanelTabs.Refresh()
     End Sub
+
+#Region "Paint the tab strip"
+    Private Shared _addIcon As Icon = My.Resources.Add
+    Private Shared _scrollIcons As Icon() = {My.Resources.ScrollLeft, My.Resources.ScrollLeft_Open, My.Resources.ScrollRight, My.Resources.ScrollRight_Open}
+
+    ''' <summary>
+    ''' Fills the whole strip, lays out every tab from the scroll offset and draws it, and sets the
+    ''' hit, drag and scroll rectangles and flags that the mouse and drag-and-drop code read.
+    ''' Every tab keeps room for the close icon, so selecting a tab never moves the others.
+    ''' </summary>
+    Private Sub PanelTabs_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PanelTabs.Paint
+        Dim g As Graphics = e.Graphics
+        Dim h As Integer = PanelTabs.Height, tabBottom As Integer = h - _TD_TabPaneHeightBottom
+        Dim areaLeft As Integer = _LeftToolBoxWidthActual, areaRight As Integer = PanelTabs.Width - _TD_RightToolBoxWidth
+        Dim firstX As Integer = areaLeft + _FirstTabXActual
+        Dim mouse As Point = PanelTabs.PointToClient(Control.MousePosition)
+        Dim visible As New Rectangle(areaLeft, 0, Math.Max(0, areaRight - areaLeft), h)
+        g.Clear(SystemColors.Control)
+        g.FillRectangle(SystemBrushes.ControlLightLight, 0, tabBottom, PanelTabs.Width, h - tabBottom)
+        g.DrawLine(SystemPens.ControlDark, 0, tabBottom, PanelTabs.Width, tabBottom)
+
+        Using tabFont As New Font(_TD_TabTextFontFamily, _TD_TabTextFontSize), fmt As New StringFormat(StringFormatFlags.NoWrap)
+            fmt.Trimming = StringTrimming.EllipsisCharacter
+            'widths, then the offset that keeps the active tab in view and leaves no gap on the right
+            Dim widths As New List(Of Integer), starts As New List(Of Integer), total As Integer = 0
+            For Each p As Page In _pages
+                Dim tw As Integer = _TD_NewTabTabMiddlePadding * 2 + _addIcon.Width
+                If p.GetType IsNot GetType(Page_NewTab) Then
+                    tw = Math.Max(_TD_MinimumDisplayWidth, _TD_TabPaddingLeft + _TD_IconPaddingLeft + p.PageIcon.Width + _TD_IconPaddingRight + _TD_TextPaddingLeft + CInt(Math.Ceiling(g.MeasureString(p.Name, tabFont).Width)) + _TD_TextPaddingRight + _TD_ClosePaddingLeft + _TD_CloseIcon.Width + _TD_ClosePaddingRight + _TD_TabPaddingRight)
+                End If
+                starts.Add(total)
+                widths.Add(tw)
+                total += tw + _TD_TabSpacing
+            Next
+            Dim ai As Integer = _pages.IndexOf(_activePage)
+            If _refocusActiveTabToVisible AndAlso ai >= 0 AndAlso areaRight > firstX Then
+                Dim l As Integer = firstX + _tabScrollOffset + starts(ai)
+                If l < firstX Then
+                    _tabScrollOffset += firstX - l + If(ai > 0, _TD_ScrollPushOverIfNotBookend, 0)
+                ElseIf l + widths(ai) > areaRight Then
+                    _tabScrollOffset -= l + widths(ai) - areaRight + If(ai < _pages.Count - 1, _TD_ScrollPushOverIfNotBookend, 0)
+                End If
+                _refocusActiveTabToVisible = False
+            End If
+            If _tabScrollOffset < 0 Then _tabScrollOffset = Math.Min(0, Math.Max(_tabScrollOffset, areaRight - firstX - total))
+            Dim endX As Integer = firstX + _tabScrollOffset + total
+            _ableToScrollLeft = _tabScrollOffset < 0
+            _ableToScrollRight = endX - _TD_TabSpacing > areaRight
+            _insertDragDropLast = _currentMouseDragState = MouseDragState.Dragging AndAlso mouse.X >= endX AndAlso mouse.X < areaRight AndAlso mouse.Y >= 0 AndAlso mouse.Y < h
+
+            'tabs: the inactive ones first, the active one last over its neighbours
+            _iconHitRectangle = Rectangle.Empty
+            _closeHitRectangle = Rectangle.Empty
+            If Not _useNewTabButtonLeft Then _newTabHitRectangle = Rectangle.Empty
+            Dim anyConnecting As Boolean = False
+            g.SetClip(visible)
+            For pass As Integer = 0 To 1
+                For i As Integer = 0 To _pages.Count - 1
+                    Dim p As Page = _pages(i)
+                    If (i = ai) <> (pass = 1) Then Continue For
+                    Dim x As Integer = firstX + _tabScrollOffset + starts(i), tw As Integer = widths(i)
+                    p.TabHitRectangle = New Rectangle(x, 0, tw, tabBottom)
+                    p.TabDragRectangle = New Rectangle(x, 0, tw + _TD_TabSpacing, h)
+                    Dim top As Integer = _TD_InactiveTabPaddingTop
+                    Dim r As New Rectangle(x, top, tw, tabBottom - top)
+                    If i = ai Then
+                        top = _TD_ActiveTabPaddingTop + _TD_ActiveTabContentExtraPaddingTop
+                        r = New Rectangle(x - _TD_ActiveTabHogPixelsLeft, _TD_ActiveTabPaddingTop, tw + _TD_ActiveTabHogPixelsLeft + _TD_ActiveTabHogPixelsRight, h - _TD_ActiveTabPaddingTop)
+                    End If
+                    Dim rh As Integer = _TD_RoundedHeight
+                    Dim outline As Point() = {New Point(r.Left, r.Bottom), New Point(r.Left, r.Top + rh), New Point(r.Left + rh, r.Top), New Point(r.Right - rh, r.Top), New Point(r.Right, r.Top + rh), New Point(r.Right, r.Bottom)}
+                    If i = ai Then
+                        Using b As New Drawing2D.LinearGradientBrush(New Rectangle(r.X, r.Y - 1, r.Width, r.Height + 2), Color.Goldenrod, SystemColors.ControlLightLight, Drawing2D.LinearGradientMode.Vertical)
+                            b.InterpolationColors = _activeTabColorBlend
+                            g.FillPolygon(b, outline)
+                        End Using
+                    Else
+                        g.FillPolygon(SystemBrushes.ControlLight, outline)
+                    End If
+                    If p.isClosing Then g.FillPolygon(_crossoutBrush, outline)
+                    g.DrawLines(SystemPens.ControlDark, outline)
+
+                    If p.GetType Is GetType(Page_NewTab) Then
+                        _newTabHitRectangle = p.TabHitRectangle
+                        _newTabDrawRectangle = New Rectangle(x + _TD_NewTabTabMiddlePadding, top + _TD_IconPaddingTop, _addIcon.Width, _addIcon.Height)
+                        g.DrawIcon(_addIcon, _newTabDrawRectangle)
+                        If _newTabBoxHighlight Then ControlPaint.DrawBorder3D(g, Rectangle.Inflate(_newTabDrawRectangle, 1, 1), Border3DStyle.SunkenOuter)
+                        Continue For
+                    End If
+                    Dim icon As Icon = p.PageIcon
+                    Dim iconRect As New Rectangle(x + _TD_TabPaddingLeft + _TD_IconPaddingLeft, top + _TD_IconPaddingTop, icon.Width, icon.Height)
+                    Dim closeRect As New Rectangle(x + tw - _TD_TabPaddingRight - _TD_ClosePaddingRight - _TD_CloseIcon.Width, top + _TD_ClosePaddingTop, _TD_CloseIcon.Width, _TD_CloseIcon.Height)
+                    Dim textX As Integer = iconRect.Right + _TD_IconPaddingRight + _TD_TextPaddingLeft
+                    g.DrawIcon(icon, iconRect)
+                    If p.RDPRef IsNot Nothing AndAlso p.RDPRef.CurrentConnectionState = RDPProp.Enums.RDPConnectionState.Connecting Then
+                        'loading animation: two arcs turning over the icon
+                        anyConnecting = True
+                        Using pen As New Pen(Color.Goldenrod, 2)
+                            g.DrawArc(pen, Rectangle.Inflate(iconRect, -1, -1), CSng(_curLoadAngleStart), 90)
+                            g.DrawArc(SystemPens.ControlDarkDark, Rectangle.Inflate(iconRect, -4, -4), CSng(_curLoadAngleStart2), 90)
+                        End Using
+                    End If
+                    g.DrawString(p.Name, tabFont, SystemBrushes.ControlText, New RectangleF(textX, top + _TD_TextPaddingTop, Math.Max(0, closeRect.Left - _TD_ClosePaddingLeft - _TD_TextPaddingRight - textX), tabBottom - top - _TD_TextPaddingTop), fmt)
+                    If i = ai Then
+                        g.DrawIcon(_TD_CloseIcon, closeRect)
+                        _iconHitRectangle = Rectangle.Intersect(iconRect, visible)
+                        _closeHitRectangle = Rectangle.Intersect(closeRect, visible)
+                        If _iconBoxHighlight Then ControlPaint.DrawBorder3D(g, Rectangle.Inflate(iconRect, 1, 1), Border3DStyle.SunkenOuter)
+                    End If
+                Next
+            Next
+            If anyConnecting Then
+                TimerLoadingAnimation.Start()
+            Else
+                TimerLoadingAnimation.Stop()
+            End If
+
+            'drag arrow over the place where a dragged tab would go
+            If _currentMouseDragState = MouseDragState.Dragging Then
+                Dim ax As Integer = -1
+                If _insertDragDropLast Then ax = endX - _TD_TabSpacing
+                For Each p As Page In _pages
+                    If ax < 0 AndAlso p.TabDragRectangle.Contains(mouse) Then ax = p.TabDragRectangle.Left
+                Next
+                If ax >= 0 Then g.FillPolygon(SystemBrushes.ControlText, {New Point(ax - _TD_DragArrowWidth \ 2, 0), New Point(ax + _TD_DragArrowWidth \ 2, 0), New Point(ax, _TD_DragArrowHeight)})
+            End If
+        End Using
+        g.ResetClip()
+
+        'left toolbox: the new-tab button
+        If _useNewTabButtonLeft Then
+            g.FillRectangle(SystemBrushes.Control, 0, 0, areaLeft, tabBottom)
+            _newTabHitRectangle = New Rectangle(0, 0, areaLeft, tabBottom)
+            _newTabDrawRectangle = New Rectangle((areaLeft - _addIcon.Width) \ 2, (tabBottom - _addIcon.Height) \ 2, _addIcon.Width, _addIcon.Height)
+            g.DrawIcon(_addIcon, _newTabDrawRectangle)
+            ControlPaint.DrawBorder3D(g, Rectangle.Inflate(_newTabDrawRectangle, 1, 1), If(_newTabBoxHighlight, Border3DStyle.SunkenOuter, Border3DStyle.RaisedInner))
+        End If
+
+        'right toolbox: the scroll arrows, raised while they can scroll, sunken while held
+        g.FillRectangle(SystemBrushes.Control, areaRight, 0, _TD_RightToolBoxWidth, tabBottom)
+        _scrollLeftHitRectangle = New Rectangle(areaRight, 0, _TD_RightToolBoxWidth \ 2, tabBottom)
+        _scrollRightHitRectangle = New Rectangle(_scrollLeftHitRectangle.Right, 0, _TD_RightToolBoxWidth - _scrollLeftHitRectangle.Width, tabBottom)
+        For Each s As Tuple(Of Rectangle, Boolean, Boolean, Integer) In {Tuple.Create(_scrollLeftHitRectangle, _ableToScrollLeft, _okayToScrollLeft, 0), Tuple.Create(_scrollRightHitRectangle, _ableToScrollRight, _okayToScrollRight, 2)}
+            Dim icon As Icon = _scrollIcons(s.Item4 + If(s.Item2, 1, 0))
+            Dim ir As New Rectangle(s.Item1.X + (s.Item1.Width - icon.Width) \ 2, (tabBottom - icon.Height) \ 2, icon.Width, icon.Height)
+            g.DrawIcon(icon, ir)
+            If s.Item2 Then ControlPaint.DrawBorder3D(g, Rectangle.Inflate(ir, 1, 1), If(s.Item3, Border3DStyle.SunkenOuter, Border3DStyle.RaisedInner))
+        Next
+    End Sub
+#End Region
 
 End Class

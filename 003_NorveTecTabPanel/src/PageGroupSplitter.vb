@@ -504,6 +504,7 @@ Public Class PageGroupSplitter
         If Not IsSplit Then
             If GetPanel1().GetType() Is GetType(PageGroup) Then
                 Dim pg1 As PageGroup = DirectCast(GetPanel1(), PageGroup)
+                If e.ThisPage IsNot Nothing AndAlso pg1.PageCountMinusNewTab < 2 Then Exit Sub 'its only tab: the pane stays as it is
                 Dim pg2 As PageGroup
                 'get a default set of PageGroupOptions so appropriate events are propagated
                 Dim pageGroupOptions As New PageGroupOptionsEventArgs()
@@ -511,9 +512,6 @@ Public Class PageGroupSplitter
                 ' relays up to the root splitter.
                 RaiseEvent RequestPageGroupOptions(Me, pageGroupOptions)
                 pg2 = New PageGroup(pageGroupOptions.Options)
-                'remove handlers, set panels to null states
-                SetPanel1()
-                SetPanel2()
 
                 'if there is a detached tab to put in this pane, or not?
                 If Not e.ThisPage Is Nothing Then
@@ -533,6 +531,9 @@ Public Class PageGroupSplitter
                         Exit Sub
                     End If
                 End If
+                'remove handlers, set panels to null states
+                SetPanel1()
+                SetPanel2()
 
                 'create new PGS's
                 Dim pgs1 As New PageGroupSplitter(pg1)
@@ -543,32 +544,29 @@ Public Class PageGroupSplitter
                 ' keep the old group there. Any direction not matched above is treated as Below.
                 If e.NewPageGroupDirection = SplitPageGroupEventArgs.Direction.ToTheRight Then
                     Orientation = Orientation.Vertical
-                    CenterSplitter()
                     SetPanel1(pgs1)
                     SetPanel2(pgs2)
                     IsSplit = True
 
                 ElseIf e.NewPageGroupDirection = SplitPageGroupEventArgs.Direction.ToTheLeft Then
                     Orientation = Orientation.Vertical
-                    CenterSplitter()
                     SetPanel1(pgs2)
                     SetPanel2(pgs1)
                     IsSplit = True
 
                 ElseIf e.NewPageGroupDirection = SplitPageGroupEventArgs.Direction.Above Then
                     Orientation = Orientation.Horizontal
-                    CenterSplitter()
                     SetPanel1(pgs2)
                     SetPanel2(pgs1)
                     IsSplit = True
 
                 Else 'SplitPageGroupEventArgs.Direction.Below then
                     Orientation = Orientation.Horizontal
-                    CenterSplitter()
                     SetPanel1(pgs1)
                     SetPanel2(pgs2)
                     IsSplit = True
                 End If
+                CenterSplitter()
                 SetFocusFromTopControl()
             End If
         End If

@@ -79,9 +79,10 @@ Public Class ExportFavorites
 
             aLI.Text = props.FavoriteName
             aLI.SubItems.Add(strFolder)
-            ' Hidden zero-width column. The export matches favorites on display name plus this
-            ' encoded path, because names alone can repeat across folders.
+            ' Hidden zero-width column. The row keeps its own favorite in Tag, because names and
+            ' paths can repeat.
             aLI.SubItems.Add(props.EncodedFavoriteFolderPath)
+            aLI.Tag = props
             aLI.Checked = True
             Me.ListViewFavorites.Items.Add(aLI)
         Next
@@ -151,13 +152,7 @@ Public Class ExportFavorites
 
                 For Each itm As ListViewItem In Me.ListViewFavorites.Items
                     If itm.Checked = True Then
-                        For Each c As RDPConnectionProperties In Me._favoritesList.FavoritesList
-                            ' Every favorite with the same name and encoded path as the checked
-                            ' row is added.
-                            If itm.Text = c.FavoriteName AndAlso itm.SubItems(2).Text = c.EncodedFavoriteFolderPath Then
-                                favsToExport.Add(New RDPConnectionPropertiesExportable(c))
-                            End If
-                        Next
+                        favsToExport.Add(New RDPConnectionPropertiesExportable(CType(itm.Tag, RDPConnectionProperties)))
                     End If
                 Next
 
@@ -238,6 +233,7 @@ Public Class ExportFavorites
                             "Export Favorites", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' The form closes only after a successful write. On error it stays open so the
                     ' user can retry.
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
 
                 ElseIf Microsoft.VisualBasic.Right(Me.SaveFileDialogExport.FileName, 4).ToUpper() = ".XML" Then
@@ -282,6 +278,7 @@ Public Class ExportFavorites
                     MessageBox.Show("Your selected favorites were successfully exported as the " & _
                            Chr(34) & "Unencrypted XML" & Chr(34) & " file type.", _
                            "Export Favorites", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Me.DialogResult = DialogResult.OK
                     Me.Close()
                 Else
                     MessageBox.Show("This version of RD Tabs can only export favorites as encrypted " _

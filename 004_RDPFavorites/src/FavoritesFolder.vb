@@ -16,6 +16,10 @@ Imports RDPProp
     Private _children As New ArrayList
     Private _folderName As String = ""
 
+    'Create an unnamed folder with no parent, as the XML serializer does before it reads one
+    Public Sub New()
+    End Sub
+
     'Create a folder with a name and its parent folder
     Public Sub New(ByVal myName As String, ByRef myParent As FavoritesFolder)
         _parent = myParent
@@ -143,11 +147,10 @@ Imports RDPProp
     Public Shared Function GetFolderNodeFromPathArray(ByRef myPathArray() As String, ByRef curFolder As FavoritesFolder, Optional ByVal index As Integer = 0) As FavoritesFolder
         'Make sure we test for invalid folders
         If curFolder Is Nothing OrElse myPathArray Is Nothing OrElse _
-               myPathArray.Length <= 1 OrElse _
                index < 0 OrElse index > myPathArray.Length - 1 OrElse _
                curFolder.FolderName.ToUpper() <> myPathArray(index).ToUpper() Then
-            ' A path needs at least two names, the root and one level below, so a one-name
-            ' path never matches, not even the root. Names are compared ignoring case.
+            ' A one-name path such as {"ROOT"} gives the root itself. Names are compared
+            ' ignoring case.
             Return Nothing
         End If
 

@@ -277,8 +277,8 @@ End Class
         _favoritesList.Clear()
 
         If Not favs Is Nothing Then
-            For Each fav As RDPConnectionPropertiesExportable In favs.FavoritesList
-                _favoritesList.Add(fav)
+            For Each fav As RDPConnectionProperties In favs.FavoritesList
+                _favoritesList.Add(New RDPConnectionPropertiesExportable(fav))
             Next
         End If
     End Sub

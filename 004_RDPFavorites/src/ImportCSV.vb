@@ -146,9 +146,9 @@ Public Class ImportCSV
                     If fields(7).Trim.Length <= 0 Then
                         ' Any authentication level other than these two shows as "Require TLS".
                         ' These labels must match the ones written for numeric input below.
-                        If _prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.LegacyALevel Then
+                        If _prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None Then
                             fields(7) = "Legacy RDP"
-                        ElseIf _prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.TryTlsAuthLevel Then
+                        ElseIf _prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Attempt Then
                             fields(7) = "Attempt TLS"
                         Else
                             fields(7) = "Require TLS"

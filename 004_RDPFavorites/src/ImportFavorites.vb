@@ -72,15 +72,9 @@ Public Class ImportFavorites
 
             For Each item As ListViewItem In ListViewFavorites.Items
                 If item.Checked Then
-                    For Each favorite As RDPProp.RDPConnectionProperties In _favoritesList.FavoritesList
-                        ' Rows are matched back to favorites by name plus the hidden encoded
-                        ' folder path column (index 2, width 0), not by position. The list view
-                        ' sorts ascending, so row order differs from file order.
-                        If item.Text = favorite.FavoriteName _
-                        AndAlso item.SubItems(2).Text = favorite.EncodedFavoriteFolderPath Then
-                            _selectedFavoritesList.Add(favorite)
-                        End If
-                    Next
+                    ' Each row holds its own favorite in Tag. The list view sorts ascending, so
+                    ' row order differs from file order.
+                    _selectedFavoritesList.Add(CType(item.Tag, RDPProp.RDPConnectionProperties))
                 End If
             Next
 
@@ -289,14 +283,14 @@ Public Class ImportFavorites
                         rdpleprop.NetworkLevelAuthentication = Boolean.Parse(lvi.SubItems(8).Text)
 
                         ' Any unrecognized authentication text, including an empty cell, becomes
-                        ' Negotiate_Security_Layer.
+                        ' Attempt.
                         Select Case lvi.SubItems(7).Text
                             Case "Legacy RDP"
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Legacy_RDP_No_Server_Authentication
+                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None
                             Case "Require TLS"
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require_TLS_With_Server_Authentication
+                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require
                             Case Else
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Negotiate_Security_Layer
+                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Attempt
                         End Select
 
                         _favoritesList.Add(rdpleprop)
@@ -335,6 +329,7 @@ Public Class ImportFavorites
             item.Text = favorite.FavoriteName
             item.SubItems.Add(folder)
             item.SubItems.Add(favorite.EncodedFavoriteFolderPath)
+            item.Tag = favorite
             ' Every loaded favorite starts out checked.
             item.Checked = True
 

@@ -7,6 +7,8 @@ Imports System.Windows.Forms
 Class ToolStripMenuItem_BlackEnabled
     Inherits ToolStripMenuItem
 
+    Private _painting As Boolean = False
+
     Public Sub New()
         MyBase.new()
         MyBase.Enabled = False
@@ -15,9 +17,9 @@ Class ToolStripMenuItem_BlackEnabled
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
-        ' Enabled is switched on only for this paint so the text draws as enabled. It is switched
-        ' off again at the end.
-        MyBase.Enabled = True
+        ' Enabled reads True only during this paint so the text draws as enabled. Setting the
+        ' base Enabled here instead would ask for another paint, endlessly.
+        _painting = True
 
         ' A selected item inside a ContextMenuStrip (that exact type only) is not painted. The
         ' selection moves on instead.
@@ -43,19 +45,17 @@ Class ToolStripMenuItem_BlackEnabled
 
         End If
 
-        MyBase.Enabled = False
+        _painting = False
 
 
     End Sub
 
     ''' <summary>
-    ''' Always reports False and ignores assignments. This shadowing applies only when the item is
-    ''' reached as this type.
+    ''' Reports False except while the item paints, and ignores assignments.
     ''' </summary>
-    Public Overloads Property Enabled() As Boolean
+    Public Overrides Property Enabled() As Boolean
         Get
-            MyBase.Enabled = False
-            Return MyBase.Enabled
+            Return _painting
         End Get
         Set(ByVal value As Boolean)
 

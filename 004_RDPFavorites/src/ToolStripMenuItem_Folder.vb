@@ -140,7 +140,7 @@ Public Class ToolStripMenuItem_Folder
 
     Public WriteOnly Property FolderName() As String
         Set(ByVal Value As String)
-            Me.LabelToolStripMenuItem.Text = "Folder: " + Me.Name
+            Me.LabelToolStripMenuItem.Text = "Folder: " + Value
         End Set
     End Property
 #End Region

@@ -19,13 +19,13 @@ Partial Public Class RDPControl
 #Region "RDP Viewer Constructors"
 
     Public Sub New()
-        Me.New(False, Enums.RDPVersionType.rdpSixty)
+        Me.New(False, Enums.RDPVersionType.AX6)
     End Sub
 
     ''' <summary>
     ''' The base setup runs first, then Reset applies the tab text and connection properties.
     ''' </summary>
-    Public Sub New(ByVal newTabText As String, ByVal properties As RDPConnectionProperties, Optional ByVal rdpType As Enums.RDPVersionType = Enums.RDPVersionType.rdpSixty, Optional ByVal connect As Boolean = False)
+    Public Sub New(ByVal newTabText As String, ByVal properties As RDPConnectionProperties, Optional ByVal rdpType As Enums.RDPVersionType = Enums.RDPVersionType.AX6, Optional ByVal connect As Boolean = False)
         MyClass.New(False, rdpType)
         MyClass.Reset(newTabText, properties)
     End Sub
@@ -123,7 +123,7 @@ Partial Public Class RDPControl
         Me._lastAXConnectionProperties.ServerName = ""
         Me._lastAXConnectionProperties.UserName = ""
         Me._lastAXConnectionProperties.RDPPort = 3389
-        Me._lastAXConnectionProperties.AuthenticationLevel = Enums.RDPAuthLevel.NoAuthReqiredOrNoSSLOrOutOfDomainAuthOrAutoReconnect
+        Me._lastAXConnectionProperties.AuthenticationLevel = Enums.RDPAuthLevel.None
 
         Me.ComboBoxComputer.Items.Clear()
         Me.ComboBoxComputer.SelectedText = ""

@@ -129,20 +129,20 @@ Partial Public Class RDPControl
     End Function
 
     Private Function GetRDPAuthLevel() As RDPProp.Enums.RDPAuthLevel
-        If _RDPVersion >= RDPVersionType.AX_ATTEMPTS_AUTHPOLICY Then
+        If _RDPVersion >= RDPVersionType.AX4 Then
 
             ' Only these two levels are mapped. Any other value, and any version below
             ' AX_ATTEMPTS_AUTHPOLICY, falls back to RDP_NO_AUTHENTICATION. AdvancedSettings4 is
             ' also read late-bound.
-            If AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.RDP_PROMPT_DISCOVER Then
-                Return RDPAuthLevel.RDP_PROMPT_DISCOVER
-            ElseIf AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.RDP_REQUIRE_AUTHENTICATION Then
-                Return RDPAuthLevel.RDP_REQUIRE_AUTHENTICATION
+            If AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.Attempt Then
+                Return RDPAuthLevel.Attempt
+            ElseIf AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.Require Then
+                Return RDPAuthLevel.Require
             End If
 
         End If
 
-        Return RDPAuthLevel.RDP_NO_AUTHENTICATION
+        Return RDPAuthLevel.None
 
     End Function
 

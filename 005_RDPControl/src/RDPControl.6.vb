@@ -36,7 +36,7 @@ Partial Public Class RDPControl
         AxMsRdpClientTerminal.AdvancedSettings2.RDPPort = Me.NumericUpDownPort.Value()
 
         'General - Server - Connect to console
-        If Not RDPVersion >= Enums.RDPVersion.XPSP2andXP2003andRDP6 Then
+        If Not RDPVersion >= Enums.RDPVersionType.AX6 Then
             ' Earlier versions only expose the console switch. From this version on, the same
             ' checkbox drives ConnectToAdministerServer.
             AxMsRdpClientTerminal.AdvancedSettings2.ConnectToServerConsole = CheckBoxConnectConsole.Checked()
@@ -58,16 +58,16 @@ Partial Public Class RDPControl
         'Display - Size - Width
         'Screen components will be setup in the load of the form
         If Me.RadioButtonCustomSize.Checked Then
-            displayMode = Enums.DisplayMode.CustomSize
+            displayMode = Enums.DisplayMode.Custom
             screenWidth = Convert.ToInt32(Me.NumericUpDownWidth.Value)
             screenHeight = Convert.ToInt32(Me.NumericUpDownHeight.Value)
             SetAXScreenSizeSettings(displayMode, screenWidth, screenHeight)
         ElseIf Me.RadioButtonFitToAppWindow.Checked Then
-            displayMode = Enums.DisplayMode.FitToAppWindow
+            displayMode = Enums.DisplayMode.FitAppWindow
             ' Only custom size passes a width and height. The other modes pass 0, 0.
             SetAXScreenSizeSettings(displayMode, 0, 0)
         Else
-            displayMode = Enums.DisplayMode.FullScreen
+            displayMode = Enums.DisplayMode.RDPAutomatic
             SetAXScreenSizeSettings(displayMode, 0, 0)
         End If
 
@@ -76,15 +76,15 @@ Partial Public Class RDPControl
 
         'Display - Colors
         If Me.RadioButton8Bit.Checked Then 'do not need to test for at least RDP 2, all versions before were less than 256 colors
-            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.Use256
+            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.EightBit
         ElseIf Me.RadioButton15Bit.Checked Then 'do not need to test for at least RDP 2, all versions before were less than 256 colors
-            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.Use32K
-        ElseIf Me.RadioButton24Bit.Checked AndAlso _RDPVersion >= Enums.RDPVersion.RDP21 Then
-            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.Use16M
-        ElseIf Me.RadioButton32Bit.Checked AndAlso _RDPVersion >= Enums.RDPVersion.RDP5 Then
-            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.Use32Bit
+            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.FifteenBit
+        ElseIf Me.RadioButton24Bit.Checked AndAlso _RDPVersion >= Enums.RDPVersionType.AX2 Then
+            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.TwentyFourBit
+        ElseIf Me.RadioButton32Bit.Checked AndAlso _RDPVersion >= Enums.RDPVersionType.AX5 Then
+            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.ThirtyTwoBit
         Else
-            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.Use65K
+            AxMsRdpClientTerminal.ColorDepth = Enums.RDPColorDepth.SixteenBit
         End If
 
         'Fix autoscroll problems (when scrollbars first appear)
@@ -104,11 +104,11 @@ Partial Public Class RDPControl
 
         'Local Resources - Remote Audio
         If Me.RadioButtonSoundDoNotPlay.Checked Then
-            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.DoNotPlay
+            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.DisableSound
         ElseIf Me.RadioButtonSoundBring.Checked Then
-            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.BringToThisComputer
+            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.RedirectToClient
         ElseIf Me.RadioButtonSoundLeave.Checked Then
-            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.LeaveAtRemoteComputer
+            AxMsRdpClientTerminal.SecuredSettings2.AudioRedirectionMode = Enums.RDPAudioRedirection.PlayAtRemote
         End If
 
 
@@ -116,9 +116,9 @@ Partial Public Class RDPControl
         'Depends if windows key enabled
 
         If Me.RadioButtonWindowsKeySend.Checked Then
-            AxMsRdpClientTerminal.SecuredSettings2.KeyboardHookMode = Enums.RDPKeyboardHookMode.WhenFullscreen
+            AxMsRdpClientTerminal.SecuredSettings2.KeyboardHookMode = Enums.RDPKeyboardHookMode.Remote_FullScreenOnly
         Else
-            AxMsRdpClientTerminal.SecuredSettings2.KeyboardHookMode = Enums.RDPKeyboardHookMode.Always
+            AxMsRdpClientTerminal.SecuredSettings2.KeyboardHookMode = Enums.RDPKeyboardHookMode.OnlyLocal
         End If
 
         'Local Resources - Local Devices and Resources - Disk Drives
@@ -137,7 +137,7 @@ Partial Public Class RDPControl
         ' Clipboard, NLA, per-drive and per-device redirection, font smoothing and composition
         ' are applied only from RDP5. Below it, _areDevicesRedirected stays False and the
         ' drive and device collections are left as they are.
-        If RDPVersion >= Enums.RDPVersion.RDP5 Then
+        If RDPVersion >= Enums.RDPVersionType.AX5 Then
 
             AxMsRdpClientTerminal.AdvancedSettings6.PublicMode = True
 
@@ -378,7 +378,7 @@ Partial Public Class RDPControl
         'Advanced tab
         'Connect from anywhere
         'The default properties already have been set above corresponding to version
-        If Me.RDPVersion >= Enums.RDPVersion.XPSP2andXP2003andRDP6 Then
+        If Me.RDPVersion >= Enums.RDPVersionType.AX6 Then
             ' When the control reports no gateway support, none of the gateway settings are
             ' touched.
             If AxMsRdpClientTerminal.TransportSettings2.GatewayIsSupported > 0 Then
@@ -484,15 +484,15 @@ Partial Public Class RDPControl
 
         'Security - Authentication level
         'Before RDP 4 (Windows 2000 and below and Windows XP w/o service pack 1), authentication level cannot be modified
-        If Me._RDPVersion >= Enums.RDPVersion.RDP4 Then
+        If Me._RDPVersion >= Enums.RDPVersionType.AX4 Then
             ' AttemptTLS and RequireTLS come from their radio buttons. Any other choice means
             ' no server authentication is required.
             If Me.RadioButtonSecurityTLSAttempt.Checked Then
-                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.AttemptTLS
+                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.Attempt
             ElseIf Me.RadioButtonSecurityTLSRequried.Checked Then
-                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.RequireTLS
+                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.Require
             Else
-                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.NotRequired
+                AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = Enums.RDPAuthLevel.None
             End If
         End If
 
@@ -526,7 +526,7 @@ Partial Public Class RDPControl
             ' The gateway host is set after the server. An invalid gateway therefore clears
             ' the server just assigned, so the caller never sees a server without a usable
             ' gateway.
-            If Me.RDPVersion >= Enums.RDPVersion.XPSP2andXP2003andRDP6 Then
+            If Me.RDPVersion >= Enums.RDPVersionType.AX6 Then
                 If Me.CheckBoxUseTSGateway.Checked() Then
                     Try
                         ' With autodetect the hostname may be blank. The trimmed text is still

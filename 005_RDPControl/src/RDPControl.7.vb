@@ -21,8 +21,7 @@ Partial Public Class RDPControl
     Public Function GetPropertiesFromConnectToDialog(Optional ByVal oldp As RDPProp.RDPConnectionProperties = Nothing) As RDPProp.RDPConnectionProperties
         Dim rp As RDPProp.RDPConnectionProperties
         ' Fields not assigned below keep what the constructor set from oldp, or the defaults when
-        ' oldp is Nothing. AutoReconnect, for example, is shown in the dialog but not read back
-        ' here.
+        ' oldp is Nothing.
         If oldp IsNot Nothing Then
             rp = New RDPProp.RDPConnectionProperties(oldp)
         Else
@@ -53,45 +52,46 @@ Partial Public Class RDPControl
         End If
         ' Fit-to-tab-pane is the fallback when neither other option is checked.
         If RadioButtonCustomSize.Checked Then
-            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.DISPLAY_CUSTOM_SIZE
+            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.Custom
         ElseIf RadioButtonFitToAppWindow.Checked Then
-            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.DISPLAY_FIT_TO_APPLICATION_WINDOW
+            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.FitAppWindow
         Else
-            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.DISPLAY_FIT_TO_TAB_PANE
+            rp.DesktopDisplayMode = RDPProp.Enums.DisplayMode.RDPAutomatic
         End If
         ' 16-bit is the fallback when no other depth is checked.
         If RadioButton8Bit.Checked Then
-            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_8Bit
+            rp.BitDepth = RDPProp.Enums.RDPColorDepth.EightBit
         ElseIf RadioButton15Bit.Checked Then
-            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_15Bit
+            rp.BitDepth = RDPProp.Enums.RDPColorDepth.FifteenBit
         ElseIf RadioButton24Bit.Checked Then
-            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_24Bit
+            rp.BitDepth = RDPProp.Enums.RDPColorDepth.TwentyFourBit
         ElseIf RadioButton32Bit.Checked Then
-            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_32Bit
+            rp.BitDepth = RDPProp.Enums.RDPColorDepth.ThirtyTwoBit
         Else
-            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_16Bit
+            rp.BitDepth = RDPProp.Enums.RDPColorDepth.SixteenBit
         End If
         rp.ScaleDesktopToFit = CheckBoxScaleToFit.Checked
         rp.HideStatusBar = CheckBoxHideStatusBar.Checked
         rp.DisableCompression = CheckBoxDisableCompression.Checked
         rp.AutoRedial = CheckBoxRedial.Checked
+        rp.AutoReconnect = CheckBoxAutoReconnect.Checked
         rp.StartProgramAfterLogon = CheckBoxProgramStart.Checked
         rp.StartProgramPath = TextBoxProgramPath.Text
         rp.StartProgramWorkingFolder = TextBoxProgramFolder.Text
 
         ' Do-not-play is the fallback for sound.
         If RadioButtonSoundBring.Checked Then
-            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RDPSND_REDIRECT_TO_CLIENT
+            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RedirectToClient
         ElseIf RadioButtonSoundLeave.Checked Then
-            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RDPSND_REDIRECT_TO_HOST
+            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.PlayAtRemote
         Else
-            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RDPSND_DO_NOT_PLAY
+            rp.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.DisableSound
         End If
         ' Anything other than "send" stores the local keyboard hook.
         If RadioButtonWindowsKeySend.Checked Then
-            rp.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.RDPHook_Focused
+            rp.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.AlwaysRemote
         Else
-            rp.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.RDPHook_Local
+            rp.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.OnlyLocal
         End If
         rp.ResourceDrives = CheckBoxDiskDrives.Checked
         rp.ResourceDevices = CheckBoxDevices.Checked
@@ -113,11 +113,11 @@ Partial Public Class RDPControl
 
         ' Standard RDP security with no authentication is the fallback.
         If RadioButtonSecurityTLSAttempt.Checked Then
-            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.RDP_AuthLevel_AttemptTLS
+            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Attempt
         ElseIf RadioButtonSecurityTLSRequried.Checked Then
-            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.RDP_AuthLevel_TLSRequired
+            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require
         Else
-            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.RDP_AuthLevel_NoAuthRequired
+            rp.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None
         End If
 
         rp.NetworkLevelAuthentication = CheckBoxEnableNetworkLevelAuthentication.Checked
@@ -136,7 +136,7 @@ Partial Public Class RDPControl
         ElseIf ComboBoxLogonMethod.SelectedItem.ToString.ToUpper = "SMART CARD" Then
             rp.TSGatewayLogonAuthMethod = RDPProp.Enums.TSGatewayLogonMethod.SmartCard
         Else
-            rp.TSGatewayLogonAuthMethod = RDPProp.Enums.TSGatewayLogonMethod.Password
+            rp.TSGatewayLogonAuthMethod = RDPProp.Enums.TSGatewayLogonMethod.SelectLater
         End If
 
 
@@ -194,9 +194,9 @@ Partial Public Class RDPControl
             NumericUpDownWidth.Value = NumericUpDownWidth.Maximum
         End Try
 
-        If prop.DesktopDisplayMode = RDPProp.Enums.DisplayMode.DISPLAY_CUSTOM_SIZE Then
+        If prop.DesktopDisplayMode = RDPProp.Enums.DisplayMode.Custom Then
             RadioButtonCustomSize.Checked = True : RadioButtonFitToAppWindow.Checked = False : RadioButtonFitToTabPane.Checked = False
-        ElseIf prop.DesktopDisplayMode = RDPProp.Enums.DisplayMode.DISPLAY_FIT_TO_APPLICATION_WINDOW Then
+        ElseIf prop.DesktopDisplayMode = RDPProp.Enums.DisplayMode.FitAppWindow Then
             RadioButtonCustomSize.Checked = False : RadioButtonFitToAppWindow.Checked = True : RadioButtonFitToTabPane.Checked = False
         Else
             RadioButtonCustomSize.Checked = False : RadioButtonFitToAppWindow.Checked = False : RadioButtonFitToTabPane.Checked = True
@@ -204,13 +204,13 @@ Partial Public Class RDPControl
         ' 24-bit is shown only when _RDPVersion is at least 2, and 32-bit only when it is at least
         ' 5. Otherwise, and for any unlisted depth, 16-bit is selected, and that is what
         ' GetPropertiesFromConnectToDialog will save next.
-        If prop.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_8Bit Then
+        If prop.BitDepth = RDPProp.Enums.RDPColorDepth.EightBit Then
             RadioButton8Bit.Checked = True : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
-        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_15Bit Then
+        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.FifteenBit Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = True : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
-        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_24Bit And _RDPVersion >= 2 Then
+        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.TwentyFourBit And _RDPVersion >= 2 Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = True : RadioButton32Bit.Checked = False
-        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.SessionSize_32Bit And _RDPVersion >= 5 Then
+        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.ThirtyTwoBit And _RDPVersion >= 5 Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = True
         Else
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = True : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
@@ -223,14 +223,14 @@ Partial Public Class RDPControl
         CheckBoxProgramStart.Checked = prop.StartProgramAfterLogon
         TextBoxProgramPath.Text = prop.StartProgramPath
         TextBoxProgramFolder.Text = prop.StartProgramWorkingFolder
-        If prop.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RDPSND_REDIRECT_TO_HOST Then
+        If prop.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.PlayAtRemote Then
             RadioButtonSoundDoNotPlay.Checked = False : RadioButtonSoundBring.Checked = False : RadioButtonSoundLeave.Checked = True
-        ElseIf prop.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RDPSND_REDIRECT_TO_CLIENT Then
+        ElseIf prop.AudioRedirectionMode = RDPProp.Enums.RDPAudioRedirection.RedirectToClient Then
             RadioButtonSoundDoNotPlay.Checked = False : RadioButtonSoundBring.Checked = True : RadioButtonSoundLeave.Checked = False
         Else
             RadioButtonSoundDoNotPlay.Checked = True : RadioButtonSoundBring.Checked = False : RadioButtonSoundLeave.Checked = False
         End If
-        If prop.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.RDPHook_Focused Then
+        If prop.KeyboardHookMode = RDPProp.Enums.RDPKeyboardHookMode.AlwaysRemote Then
             RadioButtonWindowsKeySend.Checked = True : RadioButtonWindowsKeyLeave.Checked = False
         Else
             RadioButtonWindowsKeySend.Checked = False : RadioButtonWindowsKeyLeave.Checked = True
@@ -260,11 +260,11 @@ Partial Public Class RDPControl
 
         ' standard security type options in RDP4/5/6
         If _RDPVersion >= 4 Then
-            If prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.RDP_AuthLevel_TLSRequired Then
+            If prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require Then
                 RadioButtonSecurityTLSRequried.Checked = True
                 RadioButtonSecurityTLSAttempt.Checked = False
                 RadioButtonSecurityRDP.Checked = False
-            ElseIf prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.RDP_AuthLevel_NoAuthRequired Then
+            ElseIf prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None Then
                 RadioButtonSecurityTLSRequried.Checked = False
                 RadioButtonSecurityTLSAttempt.Checked = False
                 RadioButtonSecurityRDP.Checked = True

@@ -586,12 +586,12 @@ Inherits System.Windows.Forms.UserControl
       End If
 
       'Configure the AX control for screen width and size
-      If _lastAXConnectionProperties.DesktopDisplayMode = RDPProp.Enums.DisplayMode.Fullscreen Then
-         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.Fullscreen, 0, 0)
-      ElseIf _lastAXConnectionProperties.DesktopDisplayMode = RDPProp.Enums.DisplayMode.CurrentSize Then
-         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.CurrentSize, 0, 0)
+      If _lastAXConnectionProperties.DesktopDisplayMode = RDPProp.Enums.DisplayMode.RDPAutomatic Then
+         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.RDPAutomatic, 0, 0)
+      ElseIf _lastAXConnectionProperties.DesktopDisplayMode = RDPProp.Enums.DisplayMode.FitAppWindow Then
+         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.FitAppWindow, 0, 0)
       Else
-         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.CustomSize, _lastAXConnectionProperties.DesktopWidth, _lastAXConnectionProperties.DesktopHeight)
+         SetAXScreenSizeSettings(RDPProp.Enums.DisplayMode.Custom, _lastAXConnectionProperties.DesktopWidth, _lastAXConnectionProperties.DesktopHeight)
       End If
 
       DoConnect(False)
@@ -626,7 +626,7 @@ Inherits System.Windows.Forms.UserControl
 
    End Sub
 
-   Public Sub CallClose() Implements IGenericTerminalProtocol.Close
+   Public Sub CallClose()
       'Notify the parent form to close this control.
       RaiseEvent CloseTabClicked(Me, EventArgs.Empty)
    End Sub
@@ -835,7 +835,7 @@ Inherits System.Windows.Forms.UserControl
    ''' <remarks>
    ''' 
    ''' </remarks>
-   Private Sub RDPControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+   Private Sub RDPControl_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
 
       If Not (AxMsRdpClientTerminal Is Nothing) Then
@@ -1023,6 +1023,7 @@ Inherits System.Windows.Forms.UserControl
       _timeConnected = Date.Now
       _connectionState = RDPProp.Enums.RDPConnectionState.Connected
       _isPreConnecting = False
+      _isAutoReconnecting = False
 
       RaiseEvent RequestMiscApplicationSettings(Me, dmcs)
       ' Focus is taken only if the host application allows it.

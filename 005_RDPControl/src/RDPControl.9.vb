@@ -30,8 +30,6 @@ Partial Public Class RDPControl
 
     'CONTROLS
 
-    Public Declare Auto Function ShowWindow Lib "user32" (ByVal hwnd As IntPtr, ByVal nCmdShow As Integer) As Boolean
-
     'EVENTS XML
     Public Shadows Event ConnectionStateChanged As ConnectionStateChangedEventHandler
     Public Shadows Event TitleBarChanged As TitleBarChangedEventHandler
@@ -184,6 +182,8 @@ JustGiveUp1:
                 ' Connecting state, through the reconnect branch above. That branch uses the
                 ' reconnection delay and count, and any error code there allows another try.
                 _isReconnecting = True
+                _isAutoReconnecting = True
+                _connectionState = Enums.RDPConnectionState.Disconnected
 
                 ' Example: a delay of 30, retry 1 and max 5 give "Reconnecting in 30 seconds.
                 ' Attempt 1 of 5." When max is 0 the " of N" part is omitted.
@@ -269,8 +269,9 @@ RedialFinished:
 
         ' The state is set before the menus and title update so that they reflect
         ' NotConnected.
-        _connectionState = Enums.RDPConnectionState.NotConnected
+        _connectionState = Enums.RDPConnectionState.Disconnected
         _isPreConnecting = False
+        _isAutoReconnecting = False
 
         UpdateToolStripAndMenus(True)
 
@@ -350,6 +351,7 @@ RedialFinished:
 
     Public ReadOnly Property CurrentConnectionState() As Enums.RDPConnectionState
         Get
+            If _isPreConnecting Then Return Enums.RDPConnectionState.Connecting
             Return _connectionState
         End Get
     End Property

@@ -78,6 +78,29 @@ Partial Public Class RegionSelection
         End If
     End Sub
 
+    ''' <summary>
+    ''' Releasing the left button ends the drag: the rectangle between the anchor and the pointer,
+    ''' clamped like the anchor, becomes the selection.
+    ''' </summary>
+    Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseUp(e)
+        If e.Button = System.Windows.Forms.MouseButtons.Left AndAlso _isMouseDown Then
+            _isMouseDown = False
+            Dim p As Point = PointToClient(MousePosition)
+            p.X = Math.Max(0, Math.Min(p.X, Width - 1))
+            p.Y = Math.Max(0, Math.Min(p.Y, Height - 1))
+            _selectionRectangle = Rectangle.FromLTRB(Math.Min(p.X, _mouseDownPoint.X), Math.Min(p.Y, _mouseDownPoint.Y), Math.Max(p.X, _mouseDownPoint.X), Math.Max(p.Y, _mouseDownPoint.Y))
+            Refresh()
+        End If
+    End Sub
+
+    ''' <summary>The region the user dragged, in this control's coordinates; empty until then.</summary>
+    Public ReadOnly Property SelectionRectangle() As Rectangle
+        Get
+            Return _selectionRectangle
+        End Get
+    End Property
+
 #End Region
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
@@ -115,6 +138,7 @@ Partial Public Class RegionSelection
     Sub New()
         Me.InitializeComponent()
         Cursor = System.Windows.Forms.Cursors.Cross
+        _whiteAlphaBrush = New SolidBrush(Color.FromArgb(200, 255, 255, 255))
     End Sub
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
