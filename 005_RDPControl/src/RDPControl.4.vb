@@ -28,6 +28,7 @@ Partial Public Class RDPControl
     Public Sub New(ByVal newTabText As String, ByVal properties As RDPConnectionProperties, Optional ByVal rdpType As Enums.RDPVersionType = Enums.RDPVersionType.AX6, Optional ByVal connect As Boolean = False)
         MyClass.New(False, rdpType)
         MyClass.Reset(newTabText, properties)
+        If connect Then CallConnect()
     End Sub
 
 #End Region

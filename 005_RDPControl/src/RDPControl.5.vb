@@ -22,9 +22,11 @@ Partial Public Class RDPControl
         If (_threadLaunchRemoteComputerInfoServer.Length > 0) Then
             Dim f As New NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog(_threadLaunchRemoteComputerInfoServer, _threadLaunchRemoteComputerInfoPort)
             f.ShowDialog()
+            f.Dispose()
         Else
             Dim f As New NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog()
             f.ShowDialog()
+            f.Dispose()
         End If
     End Sub
 

@@ -241,7 +241,9 @@ Partial Public Class RDPControl
         CheckBoxSerialPorts.Checked = prop.ResourceSerialPorts
         CheckBoxSmartCards.Checked = prop.ResourceSmartCards
         _selectedRedirectDrives = prop.ResourceDrivesList
-        _selectedRedirectDevices = prop.ResourceDevicesList
+        ' A copy: picking devices here must not change the profile handed in.
+        _selectedRedirectDevices = New Collections.Specialized.StringCollection
+        If prop.ResourceDevicesList IsNot Nothing Then _selectedRedirectDevices.AddRange(prop.ResourceDevicesList.Cast(Of String).ToArray)
         ' Below version 5 the clipboard box is forced on, ignoring the stored value.
         If RDPVersion >= 5 Then
             CheckBoxClipboard.Checked = prop.ResourceClipboard

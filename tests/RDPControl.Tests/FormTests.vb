@@ -108,7 +108,9 @@ Public Class FormTests
 
     <Fact>
     Public Sub C22_SelectDrivesAndDevices()
-        Using h As New Host
+        Dim p = Host.Profile("127.0.0.1", 3389)
+        p.ResourceDevicesList = New Specialized.StringCollection From {"usb1"}
+        Using h As New Host(New RDPControl("", p))
             h.Find(Of TabControl)("TabControlConnectTo").SelectedIndex = 2
             h.Find(Of CheckBox)("CheckBoxDiskDrives").Checked = True
             h.Find(Of CheckBox)("CheckBoxDevices").Checked = True
@@ -119,15 +121,21 @@ Public Class FormTests
                      End Sub
             Host.WhenShown(Of SelectRedirectDrives)(ok)
             h.Find(Of Button)("ButtonSelectDrives").PerformClick()
+            Host.WhenShown(Of SelectRedirectDevices)(ok)
+            h.Find(Of Button)("ButtonSelectDevices").PerformClick()
+            Assert.Equal(2, opened)
+            Dim back = h.Rdp.GetPropertiesFromConnectToDialog(Nothing)
+            Assert.True(back.ResourceDrives)
+            ' No device ticked: device redirection goes off, and the profile handed in keeps its list.
+            Assert.False(back.ResourceDevices)
+            Assert.Equal({"usb1"}, p.ResourceDevicesList.Cast(Of String))
+            h.Find(Of CheckBox)("CheckBoxDevices").Checked = True
             Host.WhenShown(Of SelectRedirectDevices)(Sub(f)
-                                                         CType(f.Controls.Find("CheckBoxAllDevices", True)(0), CheckBox).Checked = False
+                                                         CType(f.Controls.Find("CheckBoxAllDevices", True)(0), CheckBox).Checked = True
                                                          ok(f)
                                                      End Sub)
             h.Find(Of Button)("ButtonSelectDevices").PerformClick()
-            Assert.Equal(2, opened)
-            Dim p = h.Rdp.GetPropertiesFromConnectToDialog(Nothing)
-            Assert.True(p.ResourceDrives AndAlso p.ResourceDevices)
-            Assert.Equal({"----"}, p.ResourceDevicesList.Cast(Of String))
+            Assert.True(h.Rdp.GetPropertiesFromConnectToDialog(Nothing).ResourceDevices)
         End Using
     End Sub
 

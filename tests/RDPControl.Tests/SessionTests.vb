@@ -29,6 +29,9 @@ Public Class SessionTests
             Assert.False(h.Find(Of Control)("PanelConnecting").Visible)
             Assert.False(h.Find(Of Control)("PanelCoverAxControl").Visible)
             Assert.True(h.Client.Visible)
+            Using launched As New Host(New RDPControl("Lab", Host.Profile("127.0.0.1", Host.PortOf(server)), , True))
+                Assert.True(Host.WaitFor(Function() launched.Rdp.IsConnected))
+            End Using
         End Using
     End Sub
 
