@@ -5,8 +5,6 @@ Imports NorveTec.TabPanel
 Imports RDPFavorites
 Imports RDPProp
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>The example host run as its user runs it; servers are TcpListeners on 127.0.0.1.</summary>
 Public Class ExampleTests
     Implements IDisposable
@@ -30,20 +28,6 @@ Public Class ExampleTests
 
     Private Function Lab(Optional port As Integer = 0) As RDPConnectionProperties
         Return New RDPConnectionProperties With {.FavoriteName = "Lab", .ServerName = "127.0.0.1", .RDPPort = If(port = 0, CType(Server.LocalEndpoint, IPEndPoint).Port, port)}
-    End Function
-
-    Private Shared Sub Pump(ms As Integer)
-        WaitFor(Function() False, ms)
-    End Sub
-
-    Private Shared Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 8000) As Boolean
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        Do Until condition()
-            If Date.Now > until Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return True
     End Function
 
     Private Shared Sub ClickMenu(g As PageGroup, name As String)

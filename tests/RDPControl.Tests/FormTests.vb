@@ -46,7 +46,7 @@ Public Class FormTests
             h.Rdp.CallConnect()
             Assert.Equal("Error Initializing: Terminal Services Gateway server name is invalid.", h.Reason())
             Assert.Equal(RDPControlEventArgs_ConnectionStateChanged.RDPConnectionStates.DisconnectedError, h.States.Last)
-            Host.Pump(300)
+            Pump(300)
             Assert.False(h.Rdp.IsConnected)
         End Using
     End Sub
@@ -62,7 +62,7 @@ Public Class FormTests
             p.UserName = ""
             h.Rdp.Reset("", p)
             h.Rdp.CallConnect()
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             Assert.True(h.Client.EnableCredSspSupport)
         End Using
     End Sub
@@ -74,7 +74,7 @@ Public Class FormTests
             Dim box = h.Find(Of ComboBox)("ComboBoxComputer")
             h.Find(Of Button)("ButtonConnectToConnect").Select()
             box.Select()
-            Host.Pump(100)
+            Pump(100)
             Assert.Equal({"alpha", "beta"}, box.Items.Cast(Of String))
             Assert.True(h.Connected(h.Listen()))
             Assert.Equal({"127.0.0.1", "alpha", "beta"}, h.MRU.Cast(Of String))
@@ -89,7 +89,7 @@ Public Class FormTests
             h.Find(Of NumericUpDown)("NumericUpDownPort").Value = Host.PortOf(server)
             h.Find(Of Button)("ButtonInfo").PerformClick()
             Dim info As Form = Nothing
-            Assert.True(Host.WaitFor(Function()
+            Assert.True(WaitFor(Function()
                                          info = Application.OpenForms.OfType(Of NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog).FirstOrDefault
                                          Return info IsNot Nothing
                                      End Function))

@@ -3,7 +3,6 @@ Imports System.Net.Sockets
 Imports RDPProp
 
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Does a host's part for one RDPControl on a shown form: answers its requests and records what
@@ -130,24 +129,6 @@ Friend Class Host
                                End Sub
         timer.Start()
     End Sub
-
-    Public Shared Sub Pump(ByVal ms As Integer)
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        Do While Date.Now < until
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-    End Sub
-
-    Public Shared Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 8000) As Boolean
-        Dim until As Date = Date.Now.AddMilliseconds(ms)
-        Do Until condition()
-            If Date.Now > until Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        Loop
-        Return True
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each l As TcpListener In Listeners

@@ -21,8 +21,8 @@ Public Class LightweightControlsTests
             Dim clicked As New List(Of String)
             AddHandler bar.ItemClicked, Sub(s, e) clicked.Add(e.Item.Name & " " & e.Button.ToString)
             h.Connect("127.0.0.1", Host.PortOf(h.Listen()))
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
-            Host.Pump(100)
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
+            Pump(100)
 
             ClickItem(bar, bar.ItemsLeft("Menu"), MouseButtons.Left)
             Assert.True(h.Rdp.ContextMenuStripMainMenu.Visible)
@@ -30,7 +30,7 @@ Public Class LightweightControlsTests
 
             ClickItem(bar, bar.ItemsRight("Disconnect"), MouseButtons.Left)
             Assert.Equal({"Menu Left", "Disconnect Left"}, clicked)
-            Assert.True(Host.WaitFor(Function() h.States.Last = States.Disconnected))
+            Assert.True(WaitFor(Function() h.States.Last = States.Disconnected))
         End Using
     End Sub
 

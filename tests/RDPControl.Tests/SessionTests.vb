@@ -22,7 +22,7 @@ Public Class SessionTests
             h.Find(Of NumericUpDown)("NumericUpDownPort").Value = Host.PortOf(server)
             h.Find(Of Button)("ButtonConnectToConnect").PerformClick()
             Assert.True(h.Find(Of Control)("PanelConnecting").Visible)
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             Assert.Equal(New List(Of States) From {States.Connecting, States.Connected}, h.States)
             Assert.Equal("127.0.0.1 on 127.0.0.1:" & Host.PortOf(server), h.Titles.Last)
             Assert.Equal({"127.0.0.1"}, h.MRU.Cast(Of String))
@@ -30,7 +30,7 @@ Public Class SessionTests
             Assert.False(h.Find(Of Control)("PanelCoverAxControl").Visible)
             Assert.True(h.Client.Visible)
             Using launched As New Host(New RDPControl("Lab", Host.Profile("127.0.0.1", Host.PortOf(server)), , True))
-                Assert.True(Host.WaitFor(Function() launched.Rdp.IsConnected))
+                Assert.True(WaitFor(Function() launched.Rdp.IsConnected))
             End Using
         End Using
     End Sub
@@ -42,8 +42,8 @@ Public Class SessionTests
             For attempt As Integer = 1 To 2
                 h.Connect("127.0.0.1", Host.PortOf(server))
                 h.Find(Of Button)("ButtonCancelConnection").PerformClick()
-                Assert.True(Host.WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso h.Client.Connected = 0))
-                Host.Pump(200)
+                Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso h.Client.Connected = 0))
+                Pump(200)
                 Assert.False(h.Rdp.IsConnected)
                 Assert.Contains("cancelled by user", h.Reason())
             Next
@@ -56,7 +56,7 @@ Public Class SessionTests
             Assert.True(h.Connected(h.Listen()))
             h.Rdp.CallDisconnect()
             Assert.True(h.Find(Of Control)("PanelDisconnecting").Visible)
-            Assert.True(Host.WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso Not h.Find(Of Control)("PanelDisconnecting").Visible))
+            Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso Not h.Find(Of Control)("PanelDisconnecting").Visible))
             Assert.Equal(States.Disconnected, h.States.Last)
             Assert.Contains("Session was disconnected/cancelled by user.", h.Reason())
             Assert.Equal("Lab (off)", h.Titles.Last)
@@ -67,14 +67,14 @@ Public Class SessionTests
     Public Sub C6_FailedConnectionShowsItsReason()
         Using h As New Host
             h.Connect("127.0.0.1", Host.ClosedPort())
-            Assert.True(Host.WaitFor(Function() h.BadConnections.Count = 1))
+            Assert.True(WaitFor(Function() h.BadConnections.Count = 1))
             Assert.Equal(516, h.BadConnections(0).ErrorCode)
             Assert.StartsWith("Unable to Connect: Unable to communicate with remote server", h.Reason())
             Assert.Equal(States.DisconnectedError, h.States.Last)
             Assert.True(h.Shows("PanelCoverAxControl"))
             Assert.True(h.Find(Of NorveTec.LightweightControls.Multilabel)("MultilabelConnectTo").Items("Image_ErrorIcon").Visible)
             h.Connect("no-such-host.invalid", 3389)
-            Assert.True(Host.WaitFor(Function() h.BadConnections.Count = 2))
+            Assert.True(WaitFor(Function() h.BadConnections.Count = 2))
             Assert.Contains("Unable to resolve remote host name", h.Reason())
         End Using
     End Sub
@@ -90,16 +90,16 @@ Public Class SessionTests
                 AddHandler h.Rdp.ConnectionStateChanged, counting
                 h.Rdp.Reset("", p)
                 h.Rdp.CallConnect()
-                Assert.True(Host.WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+                Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
                 Assert.StartsWith("Redialing in 1 seconds.  Attempt 1 of 2.", h.Find(Of Label)("LabelRedialCount").Text)
-                Assert.True(Host.WaitFor(Function() h.BadConnections.Count = run))
+                Assert.True(WaitFor(Function() h.BadConnections.Count = run))
                 RemoveHandler h.Rdp.ConnectionStateChanged, counting
                 Assert.Equal(3, attempts)
             Next
             h.Rdp.CallConnect()
-            Assert.True(Host.WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+            Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
             h.Find(Of Button)("ButtonCancelRedial").PerformClick()
-            Host.Pump(1500)
+            Pump(1500)
             Assert.Equal("Disconnected: Redial cancelled by user", h.Reason())
             Assert.Equal(2, h.BadConnections.Count)
         End Using
@@ -111,11 +111,11 @@ Public Class SessionTests
             Dim server = h.Listen()
             Assert.True(h.Connected(server))
             server.AcceptTcpClient().Close()
-            Assert.True(Host.WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+            Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
             Assert.StartsWith("Reconnecting in 1 seconds.  Attempt 1 of 2.", h.Find(Of Label)("LabelRedialCount").Text)
             Assert.NotEqual(RDPProp.Enums.RDPConnectionState.Connected, h.Rdp.CurrentConnectionState)
             Assert.True(h.Rdp.IsAutoReconnecting)
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             Assert.False(h.Rdp.IsAutoReconnecting)
         End Using
     End Sub
@@ -125,10 +125,10 @@ Public Class SessionTests
         Using h As New Host
             Assert.True(h.Connected(h.Listen()))
             h.Rdp.CallDisconnect()
-            Assert.True(Host.WaitFor(Function() h.Rdp.ReconnectState))
+            Assert.True(WaitFor(Function() h.Rdp.ReconnectState))
             Assert.Equal("&Reconnect to 127.0.0.1", h.Rdp.ReconnectStateText)
             h.ClickStatusItem("Reconnect")
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
         End Using
     End Sub
 
@@ -139,7 +139,7 @@ Public Class SessionTests
             Assert.Equal("New: Web", h.Titles.Last)
             Dim server = h.Listen()
             h.Connect("127.0.0.1", Host.PortOf(server))
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             Assert.Equal({"Connecting to 127.0.0.1", "Lab on 127.0.0.1:" & Host.PortOf(server)}, h.Titles.Skip(2))
         End Using
     End Sub

@@ -32,10 +32,10 @@ Public Class ToolTests
             region.Bounds = New Rectangle(10, 30, 300, 200)
             region.Visible = True
             region.BringToFront()
-            Host.Pump(100)
+            Pump(100)
             Dim mouse = Sub(m As String, x As Integer, y As Integer)
                             Cursor.Position = region.PointToScreen(New Point(x, y))
-                            Host.Pump(50)
+                            Pump(50)
                             GetType(Control).GetMethod(m, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(region, {New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
                         End Sub
             mouse("OnMouseMove", 120, 90)
@@ -58,7 +58,7 @@ Public Class ToolTests
             p.SetPassword("s3cret")
             h.Rdp.Reset("", p)
             h.Rdp.CallConnect()
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             h.ClickStatusItem("Favorite")
             Assert.Equal("127.0.0.1", saved.ConnectionProperties.ServerName)
             Assert.Equal(Host.PortOf(server), saved.ConnectionProperties.RDPPort)
@@ -97,24 +97,24 @@ Public Class ToolTests
             p.ResourceDrives = True
             h.Rdp.Reset("", p)
             h.Rdp.CallConnect()
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             h.Rdp.UpdateToolStripAndMenus(False)
             Assert.Equal({"Connected", "640x400, 16bit", "Security: Attempt TLS", "Shared: Drives, Clipboard"},
                          {"Menu", "Resolution", "Security", "Shared"}.Select(Function(n) bar.ItemsLeft(n).Text))
             Assert.StartsWith("Time: 0:00:0", bar.ItemsLeft("Time").Text)
             Assert.False(bar.ItemsRight("Reconnect").Enabled)
             h.Rdp.CallDisconnect()
-            Assert.True(Host.WaitFor(Function() h.Shows("PanelCoverAxControl")))
+            Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl")))
             Assert.Equal(height, bar.Height)
             Assert.True(bar.ItemsRight("Reconnect").Enabled)
 
             p.HideStatusBar = True
             h.Rdp.Reset("", p)
             h.Rdp.CallConnect()
-            Assert.True(Host.WaitFor(Function() h.Rdp.IsConnected))
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
             Assert.False(bar.Visible)
             h.Rdp.CallDisconnect()
-            Assert.True(Host.WaitFor(Function() bar.Visible AndAlso bar.Height = height))
+            Assert.True(WaitFor(Function() bar.Visible AndAlso bar.Height = height))
         End Using
     End Sub
 

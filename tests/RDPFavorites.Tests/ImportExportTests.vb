@@ -18,7 +18,7 @@ Public Class ImportExportTests
                                             SetText(f, "TextBoxConfirm", "s3cret")
                                             Click(f, "ButtonOK")
                                         End Sub),
-              a3 = AnswerMessageBoxes(seen)
+              a3 = AnswerMessageBoxes(DialogResult.OK, seen)
             Return dlg.ShowDialog()
         End Using
     End Function
@@ -36,7 +36,7 @@ Public Class ImportExportTests
                                           Click(f, "ButtonOK")
                                       End Sub),
               a2 = Answer("ImportCSV", Sub(f) Click(f, "ButtonOK")),
-              a3 = AnswerMessageBoxes(seen)
+              a3 = AnswerMessageBoxes(DialogResult.OK, seen)
             If Not CBool(Run(dlg, "LoadExportedFavorites")) Then Return Nothing
         End Using
         CType(dlg.Controls.Find("RadioButtonOverwrite", True)(0), RadioButton).Checked = True

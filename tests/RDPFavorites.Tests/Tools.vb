@@ -1,13 +1,10 @@
 Imports System.Reflection
-Imports System.Threading
 Imports RDPProp
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-
 ''' <summary>
-''' Drives the forms on the test's thread and makes the favorites the tests use.
+''' Reaches the forms' parts and makes the favorites the tests use.
 ''' </summary>
-Friend Module Ui
+Friend Module Tools
     Private Const AnyMember As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>A designer member of obj that is not public, such as a dialog or a timer.</summary>
@@ -27,36 +24,6 @@ Friend Module Ui
     Friend Sub SetText(ByVal f As Form, ByVal name As String, ByVal text As String)
         f.Controls.Find(name, True)(0).Text = text
     End Sub
-
-    Friend Sub Pump(ByVal ms As Integer)
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        Do
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop While watch.ElapsedMilliseconds < ms
-    End Sub
-
-    ''' <summary>
-    ''' Answers each form of the type named, once, as it opens; its caption goes to seen.
-    ''' </summary>
-    Friend Function Answer(ByVal typeName As String, ByVal handler As Action(Of Form), Optional ByVal seen As List(Of String) = Nothing) As Windows.Forms.Timer
-        Dim answered As New HashSet(Of Form)
-        Dim timer As New Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If f.GetType.Name = typeName AndAlso f.Visible AndAlso answered.Add(f) Then
-                                           If seen IsNot Nothing Then seen.Add(f.Text)
-                                           handler(f)
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Return timer
-    End Function
-
-    Friend Function AnswerMessageBoxes(Optional ByVal seen As List(Of String) = Nothing) As Windows.Forms.Timer
-        Return Answer("MessageBoxForm", Sub(f) f.DialogResult = DialogResult.OK, seen)
-    End Function
 
     Friend Function Fav(ByVal name As String, ByVal server As String, ByVal pw As String, ParamArray folder() As String) As RDPConnectionProperties
         Dim p As New RDPConnectionProperties

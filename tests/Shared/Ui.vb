@@ -8,6 +8,10 @@ Imports System.Threading
 ''' </summary>
 Friend Module Ui
 
+    Friend Sub Pump(ByVal ms As Integer)
+        WaitFor(Function() False, ms)
+    End Sub
+
     Friend Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal timeoutMs As Integer = 10000) As Boolean
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Do
