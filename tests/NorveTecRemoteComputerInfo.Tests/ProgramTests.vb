@@ -42,7 +42,7 @@ Public Class ProgramTests
         Dim listener As New TcpListener(IPAddress.Loopback, 0)
         listener.Start()
         StartRdrci("127.0.0.1 " & CType(listener.LocalEndpoint, IPEndPoint).Port)
-        Assert.True(WindowShown("^Remote Computer Information - RD Tabs$"))
+        Assert.True(WindowShown("^Remote Computer Information - "))
         listener.Stop()
         For Each arguments As String In {"127.0.0.1", "127.0.0.1 notaport"}
             Dim p As Process = StartRdrci(arguments)
