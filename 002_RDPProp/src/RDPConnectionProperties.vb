@@ -81,10 +81,12 @@ Public Class RDPConnectionProperties
     End Sub
     'PURELY for when masking properties that we are not overriding.
     Sub SetValuesToNONNullForMasking()
-        ' Puts every copied setting to a non-zero, non-Nothing marker value. The encrypted
-        ' password bytes are left alone, and only the mask flags are touched.
+        ' Puts every copied setting to a non-zero, non-Nothing marker value. Auto naming goes off,
+        ' so a name later set to Nothing reads as Nothing. The encrypted password bytes are left
+        ' alone, and only the mask flags are touched.
         Me.RDPPort = 1
         Me.ConnectToConsole = True
+        Me.UseAutoFavoriteNamingForEmptyFavoriteNames = False
         Me.ServerName = "A"
         Me.FavoriteName = "A"
         Me.UserName = "A"
@@ -141,6 +143,7 @@ Public Class RDPConnectionProperties
     Sub SetValuesToNullForMasking()
         Me.RDPPort = 0
         Me.ConnectToConsole = False
+        Me.UseAutoFavoriteNamingForEmptyFavoriteNames = False
         Me.ServerName = Nothing
         Me.FavoriteName = Nothing
         Me.UserName = Nothing

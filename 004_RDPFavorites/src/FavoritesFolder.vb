@@ -40,6 +40,7 @@ Imports RDPProp
             '       after the AddChild function has safely increased
             '       the length of the _children array
             CType(_children(i), FavoritesFolder).Children = newChild.Children
+            RestoreParents(CType(_children(i), FavoritesFolder))
         End If
 
         _children.Sort()

@@ -36,7 +36,10 @@ Public Class FavoritesTests
     Public Sub F2_FolderTreeEditsFindsPathsAndRestoresParentsAfterLoading()
         Dim root As New FavoritesFolder("ROOT", Nothing)
         root.AddChild("Work")
-        root.AddChild("Home")
+        Dim home As New FavoritesFolder("Home", Nothing)
+        home.AddChild("Leaf")
+        root.AddChild(home)
+        Assert.Equal({"ROOT", "Home", "Leaf"}, root.Child(0).Child(0).PathArray())
         Assert.Equal(-1, root.AddChild("WORK"))
         Dim work As FavoritesFolder = root.Child(1)
         work.Child(work.AddChild("Lab")).FolderName = "Lab2"

@@ -95,13 +95,17 @@ Public Class ProfileTests
         m.SetPassword("x")
         m.SetValuesToNullForMasking()
         Assert.Null(m.ServerName)
+        m.ServerName = "srv"
         Assert.Null(m.FavoriteName)
         Assert.Null(m.ResourceDevicesList)
         Assert.Equal(0, m.RDPPort)
         Assert.False(m.PasswordMask)
         Assert.Equal("x", m.GetDecryptedPassword)
+        m = New RDPConnectionProperties
         m.SetValuesToNONNullForMasking()
         Assert.Equal("A", m.FavoriteName)
+        m.FavoriteName = Nothing
+        Assert.Null(m.FavoriteName)
         Assert.True(m.PasswordMask And m.TSGatewayPasswordMask And m.ResourceDevices)
         Assert.Equal(1, m.ResourceDevicesList.Count)
         m.ResourceDevicesList = m.ResourceDevicesList
