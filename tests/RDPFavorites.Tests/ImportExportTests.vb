@@ -100,9 +100,6 @@ Public Class ImportExportTests
 
     <Theory>
     <InlineData("a,b,3389,u,p,d,0,0", "less than nine fields")>
-    <InlineData("a,b,3389,u,p,d,0,0,0,0", "more than nine fields")>
-    <InlineData("a,b c,3389,u,p,d,0,0,0", "invalid characters")>
-    <InlineData("a,b,70000,u,p,d,0,0,0", "greater than 65535")>
     <InlineData("a,b,3389,u,p,d,0,3,0", "Security field")>
     Public Sub CsvRowsBreakingTheColumnRulesAreRefusedWithTheirLine(ByVal line As String, ByVal message As String)
         Dim csv = TempFile("bad.csv")

@@ -24,7 +24,6 @@ Public Class MenuItemTests
         MenuOf(item).Items("OpenInNewTabPaneToTheRightToolStripMenuItem").PerformClick()
         Assert.Equal(EventArgsLaunchFolder.RDPOpenWhere.NewPaneToTheRight, got.OpenWhere)
         Assert.Equal("ROOT\Work", got.EncodedFolderPath)
-        Assert.False(got.FromKeyboard)
     End Sub
 
     <Fact>

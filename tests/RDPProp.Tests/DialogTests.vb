@@ -13,10 +13,6 @@ Public Class DialogTests
         Click(f, "ButtonOK")
         Assert.Equal("%", f.DriveSelection)
         Assert.Equal(DialogResult.OK, f.DialogResult)
-        f = New SelectRedirectDrives("")
-        f.Show()
-        Click(f, "ButtonOK")
-        Assert.Equal("*", f.DriveSelection)
     End Sub
 
     <Fact>

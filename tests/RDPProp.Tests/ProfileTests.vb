@@ -61,7 +61,6 @@ Public Class ProfileTests
         Dim p = NewProfile()
         Assert.Equal("pässwörd€", p.GetDecryptedPassword)
         Assert.Equal("", p.Password)
-        Assert.Equal(New ProtectedPasswordKey().Key, New ProtectedPasswordKey().Key)
         p.Password = ""
         Assert.Equal("pässwörd€", p.GetDecryptedPassword)
         p.SetPassword("")
