@@ -1005,11 +1005,10 @@ Public Class PageGroup
 
     Public Sub MoveToNextTab()
         Try
-            ' Wraps around. When a trailing placeholder exists, stepping past the last real page
-            ' selects the placeholder, and the ActivePage setter redirects that to the rightmost
-            ' open real page.
+            ' Wraps around; a trailing placeholder is skipped, so the last real page wraps to the
+            ' first.
             If PageCountMinusNewTab > 1 Then
-                If _pages.IndexOf(ActivePage) >= (_pages.Count - 1) Then
+                If _pages.IndexOf(ActivePage) >= (PageCountMinusNewTab - 1) Then
                     'if we are currently selecting the last page, select the first
                     ActivePage = _pages(0)
 
@@ -1284,6 +1283,9 @@ Public Class PageGroup
     ''' </summary>
     Private Sub PanelTabs_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles PanelTabs.Paint
         Dim g As Graphics = e.Graphics
+        'the theme widths as the host has them now; the mouse code reads these too
+        _LeftToolBoxWidthActual = If(_useNewTabButtonLeft, _TD_LeftToolBoxWidth, 0)
+        _FirstTabXActual = If(_useNewTabButtonLeft, _TD_FirstTabXWithLeftToolbox, _TD_FirstTabXWithoutLeftToolbox)
         Dim h As Integer = PanelTabs.Height, tabBottom As Integer = h - _TD_TabPaneHeightBottom
         Dim areaLeft As Integer = _LeftToolBoxWidthActual, areaRight As Integer = PanelTabs.Width - _TD_RightToolBoxWidth
         Dim firstX As Integer = areaLeft + _FirstTabXActual

@@ -459,10 +459,10 @@ Public Class PageGroupSplitter
                     ' SetPanel2 here hook them again.
                     CType(GetPanel1(), PageGroupSplitter).SetPanel1()
                     CType(GetPanel1(), PageGroupSplitter).SetPanel2()
+                    IsSplit = True 'before Orientation, so Mono's SplitContainer places the bar anew
                     Orientation = newOrientation
                     SetPanel1(p1)
                     SetPanel2(p2)
-                    IsSplit = True
                     CenterSplitter()
                 Else
                     ' Read the group before the survivor's SetPanel1 detaches and unhooks it; it
@@ -538,6 +538,7 @@ Public Class PageGroupSplitter
                 'create new PGS's
                 Dim pgs1 As New PageGroupSplitter(pg1)
                 Dim pgs2 As New PageGroupSplitter(pg2)
+                IsSplit = True 'before Orientation, so Mono's SplitContainer places the bar anew
 
                 ' Panel1 is the left pane under Vertical and the top pane under Horizontal. So
                 ' ToTheLeft and Above put the new group pgs2 in Panel1, while ToTheRight and Below

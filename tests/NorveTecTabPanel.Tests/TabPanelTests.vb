@@ -144,6 +144,7 @@ Public Class TabPanelTests
     <Fact>
     Public Sub T4_ClickSelectsAndTabsCycle()
         Dim h As New TabHost(3), g = h.Group
+        h.Root.UseNewTabButtonLeft = False
         Click(g, MouseButtons.Left, Mid(g.Pages(0).TabHitRectangle))
         Assert.Same(g.Pages(0), g.ActivePage)
         g.MoveToPreviousTab()
@@ -284,19 +285,27 @@ Public Class TabPanelTests
 
     <Fact>
     Public Sub T11_SplitterMovesAndDoubleClickCentres()
-        Dim h As New TabHost(1), g = h.Group
+        Dim h As New TabHost(1, 300), g = h.Group
         g.NewTabAndPaneToTheRight()
+        NewGroup(h).CloseAllTabsInThisPane(False)
+        g.NewTabAndPaneBelow()
         Dim sc = DirectCast(h.Root.Controls(0), SplitContainer)
-        sc.SplitterDistance = 60
+        For Each m As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"} 'the bar dragged by its left end
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, 10, If(m = "OnMouseDown", sc.SplitterDistance + 1, 61), 0)
+            GetType(Control).GetMethod(m, Hidden).Invoke(sc, {e})
+        Next
         Assert.Equal(60, sc.SplitterDistance)
-        GetType(Control).GetMethod("OnMouseDoubleClick", Hidden).Invoke(sc, {New MouseEventArgs(MouseButtons.Left, 2, 62, 100, 0)})
-        Assert.InRange(sc.SplitterDistance, sc.Width \ 2 - 4, sc.Width \ 2)
+        GetType(Control).GetMethod("OnMouseDoubleClick", Hidden).Invoke(sc, {New MouseEventArgs(MouseButtons.Left, 2, 10, 62, 0)})
+        Assert.InRange(sc.SplitterDistance, sc.Height \ 2 - 4, sc.Height \ 2)
         h.Close()
     End Sub
 
     <Fact>
     Public Sub T12_OptionsMoveTheNewTabButtonAndPlaceNewPages()
-        Dim h As New TabHost(2), g = h.Group
+        Dim h As New TabHost(2), g = h.Group, x As Integer = g.Pages(0).TabHitRectangle.Left
+        g.TD_LeftToolBoxWidth += 20
+        Paint(g)
+        Assert.Equal(x + 20, g.Pages(0).TabHitRectangle.Left)
         h.Root.UseNewTabButtonLeft = False
         Assert.IsType(Of Page_NewTab)(g.Pages.Last)
         Assert.Equal(2, g.PageCountMinusNewTab)
