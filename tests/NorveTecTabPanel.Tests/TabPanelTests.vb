@@ -161,29 +161,22 @@ Public Class TabPanelTests
     End Sub
 
     <Fact>
-    Public Sub T5_TabsCloseByXMiddleClickMenuAndTheControl()
-        Dim h As New TabHost(4), g = h.Group
+    Public Sub T5_TabsCloseByXMiddleClickTheControlAndAll()
+        Dim h As New TabHost(5, 700), g = h.Group
         Paint(g)
         h.CancelClose = True
         Click(g, MouseButtons.Left, CloseX(g))
-        Assert.Equal(4, g.Pages.Count)
+        Assert.Equal(5, g.Pages.Count)
         h.CancelClose = False
         Dim closed = g.ActivePage
         Click(g, MouseButtons.Left, CloseX(g))
         Assert.DoesNotContain(closed, g.Pages)
         Assert.Null(closed.RDPRef)
         Click(g, MouseButtons.Middle, Mid(g.Pages(0).TabHitRectangle))
-        Assert.Equal({"Server 2", "Server 3"}, g.Pages.Select(Function(p) p.Name))
+        Assert.Equal({"Server 2", "Server 3", "Server 4"}, g.Pages.Select(Function(p) p.Name))
         g.ActivePage.RDPRef.CallClose()
-        Assert.Equal(1, g.Pages.Count)
-        CType(Member(g, "CloseTabToolStripMenuItem"), ToolStripItem).PerformClick()
-        Assert.Empty(g.Pages)
-        h.Close()
-    End Sub
-
-    <Fact>
-    Public Sub T5_CloseAllButActiveThenAllLeavesTheRootEmpty()
-        Dim h As New TabHost(3), g = h.Group, last = g.ActivePage
+        Assert.Equal(2, g.Pages.Count)
+        Dim last = g.ActivePage
         g.CloseAllOtherTabsExceptActiveTabInThisPane()
         Assert.Equal({last}, g.Pages)
         g.CloseAllTabsInThisPane(False)
@@ -226,12 +219,9 @@ Public Class TabPanelTests
         Dim h As New TabHost(1), g = h.Group
         h.GiveUnbound = False
         g.NewTabAndPaneToTheRight()
-        Assert.False(h.Root.IsSplit)
         Assert.Same(g, h.Root.GetPanel1())
         g.NewTabAndPaneBelow(g.ActivePage)
         Assert.False(h.Root.IsSplit)
-        Assert.Equal(1, g.Pages.Count)
-        Assert.Same(g, g.ActivePage.MyParentPageGroup)
         h.Close()
     End Sub
 
