@@ -24,7 +24,7 @@ Public Class MainForm
 
     Friend WithEvents Root As New PageGroupSplitter(New PageGroupOptions) With {.Dock = DockStyle.Fill}
     Friend WithEvents FavoritesMenu As New ToolStripMenuItem("&Favorites")
-    Friend ReadOnly Status As New ToolStripStatusLabel
+    Friend ReadOnly Status As New ToolStripStatusLabel("Ready")
     Private _first, _lastPage, _pending As Page
 
     <STAThread>
@@ -135,6 +135,7 @@ Public Class MainForm
 
     Private Sub Root_AddTabRequested(sender As Object, e As EventArgs) Handles Root.AddTabRequested
         _lastPage = DirectCast(sender, PageGroup).AddPage(NewPage(Nothing))
+        If _lastPage IsNot Nothing Then Text = _lastPage.Name
     End Sub
 
     Private Sub Root_RequestUnboundTab(sender As Object, e As TabCloseDetachEventArgs) Handles Root.RequestUnboundTab
@@ -142,7 +143,8 @@ Public Class MainForm
     End Sub
 
     Private Sub Root_PageGroupSplitterIsEmpty(sender As Object, e As EventArgs) Handles Root.PageGroupSplitterIsEmpty
-        Group.AddPage(NewPage(Nothing))
+        _lastPage = Group.AddPage(NewPage(Nothing))
+        If _lastPage IsNot Nothing Then Text = _lastPage.Name
     End Sub
 
     Private Sub Root_EnqueueTab(sender As Object, e As TabCloseDetachEventArgs) Handles Root.EnqueueTab

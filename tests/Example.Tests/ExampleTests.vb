@@ -94,6 +94,7 @@ Public Class ExampleTests
     <Fact>
     Public Sub X3_TheSessionsQuestionsAreAnswered()
         Dim f = Start()
+        Assert.True(f.Status.Owner.Height >= f.Status.Font.Height)
         f.Launch(Lab(), EventArgsLaunchFavorite.RDPOpenWhere.ActiveTab)
         Dim s = f.Group.ActivePage.RDPRef
         Assert.True(WaitFor(Function() s.IsConnected))
@@ -113,12 +114,16 @@ Public Class ExampleTests
         Assert.True(WaitFor(Function() s.IsConnected))
         s.CallDisconnect()
         Assert.True(WaitFor(Function() f.Text = "Lab (disconnected)"))
+        f.Group.ActivePage.Close()
+        Assert.Equal("New Connection", f.Text)
         Dim closed As New TcpListener(IPAddress.Loopback, 0)
         closed.Start()
         Dim port = CType(closed.LocalEndpoint, IPEndPoint).Port
         closed.Stop()
         f.Launch(Lab(port), EventArgsLaunchFavorite.RDPOpenWhere.ActiveTab)
         Assert.True(WaitFor(Function() f.Status.Text.StartsWith("Cannot connect to 127.0.0.1: ")))
+        ClickMenu(f.Group, "NewTabToolStripMenuItem")
+        Assert.Equal("New Connection", f.Text)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
