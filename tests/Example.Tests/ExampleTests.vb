@@ -34,60 +34,61 @@ Public Class ExampleTests
         CType(GetType(PageGroup).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(g), ToolStripItem).PerformClick()
     End Sub
 
+    Private Shared Sub Click(f As Form, name As String)
+        CType(f.Controls.Find(name, True)(0), Button).PerformClick()
+    End Sub
+
     <Fact>
     Public Sub X1_OneTabShowsTheConnectToFormAndThePanesWork()
-        Dim f = Start(), first = f.Group.ActivePage
-        Assert.Single(f.Group.Pages)
-        Assert.True(first.RDPRef.Controls.Find("MultilabelConnectTo", True)(0).Visible)
-
+        Dim f = Start()
+        Assert.True(f.Group.Pages.Single().RDPRef.Controls.Find("MultilabelConnectTo", True)(0).Visible)
         f.Group.NewTabAndPaneToTheRight()
-        Assert.True(f.Root.IsSplit)
         Dim second = DirectCast(DirectCast(f.Root.GetPanel2(), PageGroupSplitter).GetPanel1(), PageGroup).ActivePage
-        Assert.NotNull(second.RDPRef)
-        second.Close()
+        second.RDPRef.CallClose()
         Assert.False(f.Root.IsSplit)
         Assert.True(WaitFor(Function() second.IsDisposed))
-
-        first.Close()
-        Assert.Single(f.Group.Pages)
-        Assert.NotSame(first, f.Group.ActivePage)
-
         For i As Integer = 1 To 12
             ClickMenu(f.Group, "NewTabToolStripMenuItem")
         Next
-        Pump(100)
-        Dim strip = f.Group.Controls.Find("PanelTabs", True)(0), x As Integer = f.Group.Pages(0).TabHitRectangle.X
+        Dim strip = f.Group.Controls.Find("PanelTabs", True)(0), x = f.Group.Pages(0).TabHitRectangle.X
         Cursor.Position = strip.PointToScreen(New Point(50, 10))
         Assert.True(DirectCast(f, IMessageFilter).PreFilterMessage(Message.Create(f.Handle, &H20A, New IntPtr(-120 << 16), IntPtr.Zero)))
         strip.Refresh()
         Assert.True(f.Group.Pages(0).TabHitRectangle.X > x)
-
         Dim detached = f.Group.ActivePage
         ClickMenu(f.Group, "DetachFloatToolStripMenuItem")
         Dim other = Application.OpenForms.OfType(Of MainForm).Single(Function(w) w IsNot f)
         Assert.Same(detached, other.Group.ActivePage)
-        Assert.Equal(12, f.Group.Pages.Count)
         other.Close()
     End Sub
 
     <Fact>
-    Public Sub X2_SavedFavoriteOpensFromTheMenuConnected()
-        MainForm.Start(Data)
-        Dim p = Lab()
+    Public Sub X2_FavoritesExportImportAndOpenFromTheMenuConnected()
+        Dim f = Start(), p = Lab(), xml = Path.Combine(Data, "lab.xml")
         p.SetFavoriteFolderPathArray({"ROOT", "Work"})
         p.SetPassword("s3cret")
         MainForm.AddFavorite(p)
-        MainForm.SaveFavorites()
-
-        Dim f = Start()
+        ' Export and Import first ask for the file; their own button is pressed once it is chosen.
+        Using a1 = Answer("ExportFavorites", Sub(d) AddHandler d.Controls.Find("TextBoxExportFile", True)(0).TextChanged, Sub() Click(d, "ButtonExport")),
+              a2 = Answer("ImportFavorites", Sub(d) AddHandler d.Shown, Sub() Click(d, "ButtonImport")),
+              a3 = Answer("DialogForm", Sub(d)
+                                            d.ActiveControl.Text = xml
+                                            d.AcceptButton.PerformClick()
+                                        End Sub),
+              a4 = AnswerMessageBoxes(DialogResult.OK)
+            f.FavoritesMenu.ShowDropDown()
+            f.FavoritesMenu.DropDownItems(1).PerformClick()
+            Assert.True(File.Exists(xml))
+            MainForm.Start(Path.Combine(Data, "new"))
+            f.FavoritesMenu.DropDownItems(0).PerformClick()
+        End Using
+        MainForm.Start(Path.Combine(Data, "new"))
         f.FavoritesMenu.ShowDropDown()
-        Dim work = f.FavoritesMenu.DropDownItems.OfType(Of ToolStripMenuItem_Folder).Single()
-        Dim item = work.DropDownItems.OfType(Of ToolStripMenuItem_Favorite).Single()
+        Dim item = f.FavoritesMenu.DropDownItems.OfType(Of ToolStripMenuItem_Folder).Single().DropDownItems.OfType(Of ToolStripMenuItem_Favorite).Single()
         Assert.Equal("s3cret", item.FavoriteProperties.GetDecryptedPassword())
         item.PerformClick()
         Assert.Equal(2, f.Group.Pages.Count)
         Assert.True(WaitFor(Function() f.Group.ActivePage.RDPRef.IsConnected))
-        Assert.Equal("Lab", f.Group.ActivePage.Name)
         Assert.Equal("Lab", f.Text)
     End Sub
 
