@@ -97,10 +97,12 @@ Partial Public Class RDPControl
 
     ''' <summary>
     ''' Starts a connection with the settings the client holds. A redial keeps the count of
-    ''' attempts; any other connection starts it again.
+    ''' attempts; any other connection starts it again and ends a redial countdown in progress.
     ''' </summary>
     Private Sub DoConnect(ByVal isRedial As Boolean)
         If Not isRedial Then
+            TimerRedial.Stop()
+            PanelRedialing.Visible = False
             _redialCurrentRetry = 0
             _isReconnecting = False
             _isCancelling = False
@@ -181,10 +183,10 @@ Partial Public Class RDPControl
         Dim state As String = "Disconnected"
         If connected Then
             state = "Connected"
-        ElseIf busy Then
-            state = "Connecting..."
         ElseIf PanelRedialing.Visible Then
             state = If(_isReconnecting, "Reconnecting", "Redialing")
+        ElseIf busy Then
+            state = "Connecting..."
         End If
         StatusBarRDP.ItemsLeft("Menu").Text = state
         StatusBarRDP.ItemsLeft("Time").Text = "Time: " & If(connected, Date.Now.Subtract(_timeConnected).ToString("h\:mm\:ss"), "")

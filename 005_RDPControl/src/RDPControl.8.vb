@@ -616,12 +616,14 @@ Inherits System.Windows.Forms.UserControl
 
    Public Sub CallDisconnect() Implements IGenericTerminalProtocol.Disconnect
 
-      ' Connected means disconnect, and a pending connection means cancel. Otherwise nothing
-      ' happens, including while a warning dialog has disabled the cancel button.
+      ' Connected means disconnect, a pending connection or a redial countdown means cancel.
+      ' Otherwise nothing happens, including while a warning dialog has disabled the cancel button.
       If IsConnected Then
          DoDisconnect()
       ElseIf ButtonCancelConnection.Enabled Then
          ButtonCancelConnection_Click(Me, EventArgs.Empty)
+      ElseIf PanelRedialing.Visible Then
+         ButtonCancelRedial_Click(Me, EventArgs.Empty)
       End If
 
    End Sub

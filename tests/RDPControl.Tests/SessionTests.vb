@@ -121,14 +121,20 @@ Public Class SessionTests
     End Sub
 
     <Fact>
-    Public Sub C9_ReconnectToTheLastServer()
+    Public Sub C9_ReconnectToTheLastServerEndsTheReconnectCountdown()
         Using h As New Host
-            Assert.True(h.Connected(h.Listen()))
+            h.Settings.ReconnectionDelay = 2
+            Dim server = h.Listen()
+            Assert.True(h.Connected(server))
+            server.AcceptTcpClient().Close()
+            Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+            h.ClickStatusItem("Reconnect")
+            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
+            Pump(2500)
+            Assert.True(h.Rdp.IsConnected AndAlso h.Client.Parent.Controls.GetChildIndex(h.Client) = 0)
             h.Rdp.CallDisconnect()
             Assert.True(WaitFor(Function() h.Rdp.ReconnectState))
             Assert.Equal("&Reconnect to 127.0.0.1", h.Rdp.ReconnectStateText)
-            h.ClickStatusItem("Reconnect")
-            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
         End Using
     End Sub
 

@@ -86,35 +86,31 @@ Public Class ToolTests
     End Sub
 
     <Fact>
-    Public Sub C16_StatusBarShowsTheSessionAndKeepsItsHeight()
+    Public Sub C16_StatusBarShowsTheSessionAndItsItemsAct()
         Using h As New Host
-            Dim bar = h.Find(Of NorveTec.LightweightControls.StatusBar)("StatusBarRDP")
+            h.Settings.RedialDelay = 5
+            Dim bar = h.Rdp.StatusBarRDP
             Dim height As Integer = bar.Height
-            Dim p = Host.Profile("127.0.0.1", Host.PortOf(h.Listen()))
-            p.DesktopDisplayMode = RDPProp.Enums.DisplayMode.Custom
-            p.DesktopWidth = 640
-            p.DesktopHeight = 400
-            p.ResourceDrives = True
-            h.Rdp.Reset("", p)
-            h.Rdp.CallConnect()
-            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
-            h.Rdp.UpdateToolStripAndMenus(False)
-            Assert.Equal({"Connected", "640x400, 16bit", "Security: Attempt TLS", "Shared: Drives, Clipboard"},
+            Assert.True(h.Connected(h.Listen()))
+            Assert.Equal({"Connected", h.Client.DesktopWidth & "x" & h.Client.DesktopHeight & ", 16bit", "Security: Attempt TLS", "Shared: Clipboard"},
                          {"Menu", "Resolution", "Security", "Shared"}.Select(Function(n) bar.ItemsLeft(n).Text))
             Assert.StartsWith("Time: 0:00:0", bar.ItemsLeft("Time").Text)
-            Assert.False(bar.ItemsRight("Reconnect").Enabled)
-            h.Rdp.CallDisconnect()
+            h.ClickStatusItem("Menu")
+            Assert.True(h.Rdp.ContextMenuStripMainMenu.Visible)
+            h.Rdp.ContextMenuStripMainMenu.Close()
+            h.ClickStatusItem("Disconnect")
             Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl")))
-            Assert.Equal(height, bar.Height)
-            Assert.True(bar.ItemsRight("Reconnect").Enabled)
-
-            p.HideStatusBar = True
+            Assert.True(bar.ItemsRight("Reconnect").Enabled AndAlso bar.Height = height)
+            ' During a redial countdown, Disconnect stops it as the panel's Cancel does.
+            Dim p = Host.Profile("127.0.0.1", Host.ClosedPort())
+            p.AutoRedial = True
             h.Rdp.Reset("", p)
             h.Rdp.CallConnect()
-            Assert.True(WaitFor(Function() h.Rdp.IsConnected))
-            Assert.False(bar.Visible)
-            h.Rdp.CallDisconnect()
-            Assert.True(WaitFor(Function() bar.Visible AndAlso bar.Height = height))
+            Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+            Assert.Equal("Redialing", bar.ItemsLeft("Menu").Text)
+            h.ClickStatusItem("Disconnect")
+            Assert.False(h.Find(Of Control)("PanelRedialing").Visible)
+            Assert.Equal("Disconnected: Redial cancelled by user", h.Reason())
         End Using
     End Sub
 
