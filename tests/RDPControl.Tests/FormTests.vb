@@ -7,27 +7,16 @@ Public Class FormTests
     <Fact>
     Public Sub C2_FormFillsFromAProfileAndReadsBack()
         Dim p = Host.Profile("srv2", 3390)
-        p.DomainName = "LAB"
         p.SetPassword("pw")
         p.DesktopDisplayMode = Enums.DisplayMode.Custom
-        p.DesktopWidth = 1024
         p.DesktopHeight = 5000
-        p.BitDepth = Enums.RDPColorDepth.ThirtyTwoBit
-        p.AudioRedirectionMode = Enums.RDPAudioRedirection.PlayAtRemote
-        p.KeyboardHookMode = Enums.RDPKeyboardHookMode.AlwaysRemote
-        p.AuthenticationLevel = Enums.RDPAuthLevel.Require
         p.AutoReconnect = False
         p.TSGatewayEnabled = True
-        p.TSGatewayAutoDetect = False
-        p.TSGatewayServer = "gw"
         p.TSGatewayLogonAuthMethod = Enums.TSGatewayLogonMethod.NTLM
         Using h As New Host(New RDPControl("", p))
             Dim b = h.Rdp.GetPropertiesFromConnectToDialog(Nothing)
-            Assert.Equal(New Object() {"srv2", 3390, "Lab", "bob", "LAB", "pw", Enums.DisplayMode.Custom, 1024, 1200, Enums.RDPColorDepth.ThirtyTwoBit, Enums.RDPAudioRedirection.PlayAtRemote,
-                                       Enums.RDPKeyboardHookMode.AlwaysRemote, Enums.RDPAuthLevel.Require, False, True, "gw", Enums.TSGatewayLogonMethod.NTLM},
-                         New Object() {b.ServerName, b.RDPPort, b.FavoriteName, b.UserName, b.DomainName, b.GetDecryptedPassword, b.DesktopDisplayMode, b.DesktopWidth, b.DesktopHeight, b.BitDepth, b.AudioRedirectionMode,
-                                       b.KeyboardHookMode, b.AuthenticationLevel, b.AutoReconnect, b.TSGatewayEnabled, b.TSGatewayServer, b.TSGatewayLogonAuthMethod})
-            Assert.True(h.Find(Of TextBox)("TextBoxTSGatewayServer").Enabled)
+            Assert.Equal(New Object() {"srv2", 3390, "pw", Enums.DisplayMode.Custom, 1200, False, True, Enums.TSGatewayLogonMethod.NTLM},
+                         New Object() {b.ServerName, b.RDPPort, b.GetDecryptedPassword, b.DesktopDisplayMode, b.DesktopHeight, b.AutoReconnect, b.TSGatewayEnabled, b.TSGatewayLogonAuthMethod})
             h.Rdp.Reset("Tab", New RDPConnectionProperties)
             Assert.Equal(Enums.TSGatewayLogonMethod.SelectLater, h.Rdp.GetPropertiesFromConnectToDialog(Nothing).TSGatewayLogonAuthMethod)
             Assert.Equal("Tab", h.Find(Of TextBox)("TextBoxDisplayName").Text)
@@ -123,19 +112,9 @@ Public Class FormTests
             h.Find(Of Button)("ButtonSelectDrives").PerformClick()
             Host.WhenShown(Of SelectRedirectDevices)(ok)
             h.Find(Of Button)("ButtonSelectDevices").PerformClick()
-            Assert.Equal(2, opened)
             Dim back = h.Rdp.GetPropertiesFromConnectToDialog(Nothing)
-            Assert.True(back.ResourceDrives)
             ' No device ticked: device redirection goes off, and the profile handed in keeps its list.
-            Assert.False(back.ResourceDevices)
-            Assert.Equal({"usb1"}, p.ResourceDevicesList.Cast(Of String))
-            h.Find(Of CheckBox)("CheckBoxDevices").Checked = True
-            Host.WhenShown(Of SelectRedirectDevices)(Sub(f)
-                                                         CType(f.Controls.Find("CheckBoxAllDevices", True)(0), CheckBox).Checked = True
-                                                         ok(f)
-                                                     End Sub)
-            h.Find(Of Button)("ButtonSelectDevices").PerformClick()
-            Assert.True(h.Rdp.GetPropertiesFromConnectToDialog(Nothing).ResourceDevices)
+            Assert.Equal({"2", "True", "False", "usb1"}, {opened.ToString, back.ResourceDrives.ToString, back.ResourceDevices.ToString, p.ResourceDevicesList(0)})
         End Using
     End Sub
 

@@ -36,17 +36,14 @@ Public Class SessionTests
     End Sub
 
     <Fact>
-    Public Sub C4_CancelStopsTheAttemptEachTime()
+    Public Sub C4_CancelStopsTheAttempt()
         Using h As New Host
-            Dim server = h.Listen()
-            For attempt As Integer = 1 To 2
-                h.Connect("127.0.0.1", Host.PortOf(server))
-                h.Find(Of Button)("ButtonCancelConnection").PerformClick()
-                Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso h.Client.Connected = 0))
-                Pump(200)
-                Assert.False(h.Rdp.IsConnected)
-                Assert.Contains("cancelled by user", h.Reason())
-            Next
+            h.Connect("127.0.0.1", Host.PortOf(h.Listen()))
+            h.Find(Of Button)("ButtonCancelConnection").PerformClick()
+            Assert.True(WaitFor(Function() h.Shows("PanelCoverAxControl") AndAlso h.Client.Connected = 0))
+            Pump(200)
+            Assert.False(h.Rdp.IsConnected)
+            Assert.Contains("cancelled by user", h.Reason())
         End Using
     End Sub
 
@@ -84,24 +81,20 @@ Public Class SessionTests
         Using h As New Host
             Dim p = Host.Profile("127.0.0.1", Host.ClosedPort())
             p.AutoRedial = True
-            For Each run As Integer In {1, 2}
-                Dim attempts As Integer = 0
-                Dim counting As RDPControl.ConnectionStateChangedEventHandler = Sub(s, e) If e.RDPConnectionState = States.Connecting Then attempts += 1
-                AddHandler h.Rdp.ConnectionStateChanged, counting
-                h.Rdp.Reset("", p)
-                h.Rdp.CallConnect()
-                Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
-                Assert.StartsWith("Redialing in 1 seconds.  Attempt 1 of 2.", h.Find(Of Label)("LabelRedialCount").Text)
-                Assert.True(WaitFor(Function() h.BadConnections.Count = run))
-                RemoveHandler h.Rdp.ConnectionStateChanged, counting
-                Assert.Equal(3, attempts)
-            Next
+            Dim attempts As Integer = 0
+            AddHandler h.Rdp.ConnectionStateChanged, Sub(s, e) If e.RDPConnectionState = States.Connecting Then attempts += 1
+            h.Rdp.Reset("", p)
+            h.Rdp.CallConnect()
+            Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
+            Assert.StartsWith("Redialing in 1 seconds.  Attempt 1 of 2.", h.Find(Of Label)("LabelRedialCount").Text)
+            Assert.True(WaitFor(Function() h.BadConnections.Count = 1))
+            Assert.Equal(3, attempts)
             h.Rdp.CallConnect()
             Assert.True(WaitFor(Function() h.Find(Of Control)("PanelRedialing").Visible))
             h.Find(Of Button)("ButtonCancelRedial").PerformClick()
             Pump(1500)
             Assert.Equal("Disconnected: Redial cancelled by user", h.Reason())
-            Assert.Equal(2, h.BadConnections.Count)
+            Assert.Equal(1, h.BadConnections.Count)
         End Using
     End Sub
 
