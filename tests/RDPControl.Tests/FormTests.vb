@@ -82,6 +82,10 @@ Public Class FormTests
                                          info = Application.OpenForms.OfType(Of NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog).FirstOrDefault
                                          Return info IsNot Nothing
                                      End Function))
+            ' Closed after its second ping, its workers at rest: under Mono a worker aborted inside
+            ' its On Error Resume Next updates keeps running, and the test process cannot end.
+            Dim pings = info.Controls.Find("LabelSuccessfulPings", True)(0)
+            Assert.True(WaitFor(Function() pings.Text.EndsWith("/ 2")))
             info.Invoke(Sub() info.Close())
         End Using
     End Sub
