@@ -82,11 +82,12 @@ Public Class FormTests
                                          info = Application.OpenForms.OfType(Of NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog).FirstOrDefault
                                          Return info IsNot Nothing
                                      End Function))
-            ' Closed after its second ping, its workers at rest: under Mono a worker aborted inside
-            ' its On Error Resume Next updates keeps running, and the test process cannot end.
+            ' Closed after its second ping, its workers at rest (under Mono a worker aborted inside its
+            ' On Error Resume Next updates runs on, and the process cannot end), and gone before the next test.
             Dim pings = info.Controls.Find("LabelSuccessfulPings", True)(0)
             Assert.True(WaitFor(Function() pings.Text.EndsWith("/ 2")))
             info.Invoke(Sub() info.Close())
+            Assert.True(WaitFor(Function() info.IsDisposed))
         End Using
     End Sub
 
