@@ -109,7 +109,7 @@ Public Class RemoteComputerInfoControl
 
         ' The thread reads _scanServer and _rdpPort only after Start below, so setting them after
         ' creating the thread is still in time.
-        _scanThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServer))
+        _scanThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServer)) With {.IsBackground = True}
         _scanServer = server
         ' Ports outside 0 to 65535 fall back to 3389.
         If port > 65535 Or port < 0 Then
@@ -156,7 +156,7 @@ Public Class RemoteComputerInfoControl
             ' Both counters are reset after KillThreads has aborted the previous ping thread, so
             ' the new thread counts from zero.
             _pingSuccesses = 0
-            _pingThread = New Thread(New ThreadStart(AddressOf PingServer))
+            _pingThread = New Thread(New ThreadStart(AddressOf PingServer)) With {.IsBackground = True}
             _pingThread.Start()
 
             'Begin checking portstatus
@@ -175,7 +175,7 @@ Public Class RemoteComputerInfoControl
             End Try
 
             ' The session listing starts only after the port check has finished.
-            _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions))
+            _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions)) With {.IsBackground = True}
             _sessionThread.Start()
         Catch ex1 As ThreadAbortException
 
@@ -582,7 +582,7 @@ Public Class RemoteComputerInfoControl
         If _sessionThread Is Nothing OrElse Not _sessionThread.IsAlive Then
             ThreadClearListViewItems(Me.ListViewTSEnumeration, _threadInvokeCount)
             ThreadTSScanPanels(False, True, _threadInvokeCount)
-            _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions))
+            _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions)) With {.IsBackground = True}
             _sessionThread.Start()
         End If
 

@@ -21,12 +21,23 @@ Public Class ProgramTests
         Return p
     End Function
 
-    ''' <summary>Waits for a window whose name matches.</summary>
-    Private Shared Function WindowShown(ByVal namePattern As String) As Boolean
-        Using xdotool As Process = Process.Start(New ProcessStartInfo("timeout", "20 xdotool search --sync --onlyvisible --name """ & namePattern & """") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    ''' <summary>Waits for a window whose name matches, then types the keys into it.</summary>
+    Private Shared Function WindowShown(ByVal namePattern As String, Optional ByVal keys As String = "") As Boolean
+        Using xdotool As Process = Process.Start(New ProcessStartInfo("timeout", "20 xdotool search --sync --onlyvisible --name """ & namePattern & """" & If(keys = "", "", " windowfocus --sync key --window 0 " & keys)) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             xdotool.WaitForExit()
             Return xdotool.ExitCode = 0
         End Using
+    End Function
+
+    ''' <summary>A user setting as rdrci has saved it, or Nothing before a whole save.</summary>
+    Private Function SavedSetting(ByVal name As String) As String
+        Dim config As New Xml.XmlDocument
+        Try
+            config.Load(Directory.GetFiles(_home, "user.config", SearchOption.AllDirectories)(0))
+            Return config.SelectSingleNode("//setting[@name='" & name & "']/value").InnerText
+        Catch ex As Exception
+            Return Nothing
+        End Try
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -50,6 +61,23 @@ Public Class ProgramTests
             Assert.False(p.HasExited)
             p.Kill()
         Next
+    End Sub
+
+    <Fact>
+    Public Sub R15_CloseOrEscapeAfterAScanEndsTheProgramAndRecordsTheExitTime()
+        Dim listener As New TcpListener(IPAddress.Loopback, 0)
+        listener.Start()
+        For Each key As String In {"alt+c", "Escape"}
+            Dim p As Process = StartRdrci("127.0.0.1 " & CType(listener.LocalEndpoint, IPEndPoint).Port)
+            Assert.True(listener.Server.Poll(20000000, SelectMode.SelectRead))
+            listener.AcceptTcpClient().Close()
+            Assert.True(WaitFor(Function() SavedSetting("DelayNeeded") IsNot Nothing))
+            Dim closing As DateTime = DateTime.Now.AddSeconds(-1)
+            Assert.True(WindowShown("^Remote Computer Information - ", key))
+            Assert.True(p.WaitForExit(10000))
+            Assert.InRange(Date.Parse(SavedSetting("LastExitTimeStamp"), Globalization.CultureInfo.InvariantCulture), closing, DateTime.Now)
+        Next
+        listener.Stop()
     End Sub
 
 End Class

@@ -282,26 +282,6 @@ Public Class RemoteComputerInfoTests
     End Sub
 
     <Fact>
-    Public Sub R15_CloseByButtonOrEscapeAndTheExitTimeIsRecorded()
-        Dim dialog As RemoteComputerInfoDialog = Open()
-        dialog.ButtonClose.PerformClick()
-        Assert.False(dialog.Visible)
-        dialog = Open()
-        GetType(Form).GetMethod("ProcessDialogKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog, {Keys.Escape})
-        Assert.False(dialog.Visible)
-
-        Dim started As DateTime = DateTime.Now
-        Dim responder As Windows.Forms.Timer = AnswerMessageBoxes(DialogResult.OK)
-        Dim start As New EXEStart
-        _dialogs.Add(start)
-        start.Show()
-        Assert.True(WaitFor(Function() start.IsDisposed))
-        responder.Stop()
-        Assert.True(Settings.DelayNeeded)
-        Assert.InRange(Settings.LastExitTimeStamp, started, DateTime.Now)
-    End Sub
-
-    <Fact>
     Public Sub R16_ErrorReportIsSentToTheURL()
         Dim http As New HttpListener
         Dim url As String = "http://127.0.0.1:" & _port + 1 & "/report/"
