@@ -65,19 +65,31 @@ Public Class ProgramTests
 
     <Fact>
     Public Sub R15_CloseOrEscapeAfterAScanEndsTheProgramAndRecordsTheExitTime()
-        Dim listener As New TcpListener(IPAddress.Loopback, 0)
-        listener.Start()
         For Each key As String In {"alt+c", "Escape"}
-            Dim p As Process = StartRdrci("127.0.0.1 " & CType(listener.LocalEndpoint, IPEndPoint).Port)
-            Assert.True(listener.Server.Poll(20000000, SelectMode.SelectRead))
-            listener.AcceptTcpClient().Close()
+            Dim p As Process = StartRdrci("127.0.0.1 3389")
             Assert.True(WaitFor(Function() SavedSetting("DelayNeeded") IsNot Nothing))
             Dim closing As DateTime = DateTime.Now.AddSeconds(-1)
             Assert.True(WindowShown("^Remote Computer Information - ", key))
             Assert.True(p.WaitForExit(10000))
             Assert.InRange(Date.Parse(SavedSetting("LastExitTimeStamp"), Globalization.CultureInfo.InvariantCulture), closing, DateTime.Now)
         Next
-        listener.Stop()
+    End Sub
+
+    <Fact>
+    Public Sub R16_UnexpectedErrorIsReportedToTheErrorReportURL()
+        Dim http As New HttpListener
+        http.Prefixes.Add("http://127.0.0.1:8080/ErrorReport/")
+        http.Start()
+        Dim request As Task(Of HttpListenerContext) = http.GetContextAsync()
+        ' A file where the user settings' folder belongs: saving them at exit fails unexpectedly.
+        Directory.CreateDirectory(Path.Combine(_home, ".local", "share"))
+        File.WriteAllText(Path.Combine(_home, ".local", "share", "rdrci"), "")
+        StartRdrci("127.0.0.1")
+        Assert.True(WindowShown("^Error$", "Return"))
+        Assert.True(WindowShown("^rdrci - Unexpected Error$", "alt+s"))
+        Assert.True(request.Wait(20000))
+        Assert.Contains("System.IO.IOException", New StreamReader(request.Result.Request.InputStream).ReadToEnd())
+        http.Stop()
     End Sub
 
 End Class

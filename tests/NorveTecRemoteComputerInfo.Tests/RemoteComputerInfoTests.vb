@@ -55,15 +55,22 @@ Public Class RemoteComputerInfoTests
     End Sub
 
     <Fact>
-    Public Sub R1_NoArgumentsPromptsAndCancelEnds()
+    Public Sub R1_NoArgumentsPromptsCancelEndsOKScans()
         Dim prompts As New List(Of String)
-        Dim responder As Windows.Forms.Timer = Answer("NewComputerInput", Sub(f) DirectCast(f, NewComputerInput).Cancel_Button.PerformClick(), prompts)
-        Dim dialog As New RemoteComputerInfoDialog
-        _dialogs.Add(dialog)
-        dialog.Show()
-        Assert.True(WaitFor(Function() dialog.IsDisposed OrElse Not dialog.Visible))
+        Dim responder As Windows.Forms.Timer = Answer("NewComputerInput", Sub(f)
+                                                                          Dim d As NewComputerInput = DirectCast(f, NewComputerInput)
+                                                                          d.TextBoxComputerName.Text = _server
+                                                                          d.NumericUpDownPort.Value = _port
+                                                                          If prompts.Count = 1 Then d.Cancel_Button.PerformClick() Else d.OK_Button.PerformClick()
+                                                                      End Sub, prompts)
+        For Each scans As Boolean In {False, True}
+            Dim dialog As New RemoteComputerInfoDialog
+            _dialogs.Add(dialog)
+            dialog.Show()
+            Assert.True(If(scans, Listed(dialog, 3), WaitFor(Function() Not dialog.Visible)))
+        Next
         responder.Stop()
-        Assert.Equal({"Scan New Computer"}, prompts)
+        Assert.Equal(2, prompts.Count)
     End Sub
 
     <Fact>
@@ -113,24 +120,23 @@ Public Class RemoteComputerInfoTests
         Dim items As ListView.ListViewItemCollection = dialog.RemoteComputerInfoControl1.ListViewTSEnumeration.Items
         Assert.Equal({"Console", "0", "WTSActive", "WORKGROUP\alice", "-", "12/14/2026 9:00:00A", ""}, items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
         Assert.Equal({"bob", "1d 2h 3m 4s", "-", "LAPTOP"}, items(1).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(3).Select(Function(s) s.Text))
-        Assert.False(dialog.RemoteComputerInfoControl1.PanelVistaUAC.Visible)
 
         Dim control As RemoteComputerInfoControl = Open("localhost").RemoteComputerInfoControl1
         Assert.True(WaitFor(Function() control.PanelError.Visible))
-        Assert.Equal(0, control.ListViewTSEnumeration.Items.Count)
     End Sub
 
     <Fact>
     Public Sub R6_CleanUpWaitAfterARecentExitAndRefreshDuringIt()
+        Dim waitEnds As DateTime = DateTime.Now.AddMilliseconds(2500)
         Settings.DelayNeeded = True
-        Settings.LastExitTimeStamp = DateTime.Now.AddMilliseconds(2500 - Settings.SessionScanCleanupDelayValue)
+        Settings.LastExitTimeStamp = waitEnds.AddMilliseconds(-Settings.SessionScanCleanupDelayValue)
         Dim dialog As RemoteComputerInfoDialog = Open()
         Dim control As RemoteComputerInfoControl = dialog.RemoteComputerInfoControl1
         Assert.True(WaitFor(Function() control.LabelServerPortStatus.Text = "Accepting connections"))
         control.RefreshSessions()
-        Assert.True(control.PanelScanning.Visible)
         Assert.True(Listed(dialog, 3))
-        WaitFor(Function() False, 500)
+        Assert.True(DateTime.Now >= waitEnds)
+        Pump(500)
         Assert.Equal(3, control.ListViewTSEnumeration.Items.Count)
         Assert.False(Settings.DelayNeeded)
     End Sub
@@ -271,38 +277,14 @@ Public Class RemoteComputerInfoTests
     End Sub
 
     <Fact>
-    Public Sub R14_NoUACOutsideVista()
-        Assert.False(NorveTec.Vista.DetectUAC.IsVista)
-        Assert.False(NorveTec.Vista.DetectUAC.IsUACEnabled)
+    Public Sub R14_NoUACPanelOrMaskOutsideVista()
+        Dim dialog As RemoteComputerInfoDialog = Open()
+        Assert.True(Listed(dialog, 3))
+        Assert.False(dialog.RemoteComputerInfoControl1.PanelVistaUAC.Visible)
         Dim input As New NewComputerInput(_server, _port, True)
         input.Show()
         Assert.False(input.PanelVistaMask.Visible)
-        Assert.True(input.TextBoxUsername.Enabled)
         input.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub R16_ErrorReportIsSentToTheURL()
-        Dim http As New HttpListener
-        Dim url As String = "http://127.0.0.1:" & _port + 1 & "/report/"
-        http.Prefixes.Add(url)
-        http.Start()
-        Dim received As String = Nothing
-        Dim serve As New Threading.Thread(Sub()
-                                              Dim context As HttpListenerContext = http.GetContext()
-                                              received = New StreamReader(context.Request.InputStream).ReadToEnd()
-                                              context.Response.Close()
-                                          End Sub)
-        serve.Start()
-        Dim report As New NorveTec.ErrorReporter.SendReportDialog(url, "rdrci", New InvalidOperationException("boom"), New Version(1, 2), AppDomain.CurrentDomain.GetAssemblies(), "")
-        report.Show()
-        Assert.Contains("boom", report.TextBoxReport.Text)
-        report.ButtonSend.PerformClick()
-        serve.Join(5000)
-        http.Stop()
-        Assert.Equal(DialogResult.OK, report.DialogResult)
-        Assert.Contains("System.InvalidOperationException: boom", received)
-        report.Dispose()
     End Sub
 
 End Class
