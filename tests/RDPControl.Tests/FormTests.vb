@@ -80,11 +80,12 @@ Public Class FormTests
             Dim info As Form = Nothing
             Assert.True(WaitFor(Function()
                                          info = Application.OpenForms.OfType(Of NorveTec.RemoteComputerInfo.RemoteComputerInfoDialog).FirstOrDefault
-                                         Return info IsNot Nothing
+                                         Return info IsNot Nothing AndAlso info.IsHandleCreated
                                      End Function))
             ' Closed after its second ping, its workers at rest (under Mono a worker aborted inside its
             ' On Error Resume Next updates runs on, and the process cannot end), and gone before the next test.
-            Dim pings = info.Controls.Find("LabelSuccessfulPings", True)(0)
+            ' Its controls are searched on its own thread, which changes them.
+            Dim pings = CType(info.Invoke(Function() info.Controls.Find("LabelSuccessfulPings", True)(0)), Control)
             Assert.True(WaitFor(Function() pings.Text.EndsWith("/ 2")))
             info.Invoke(Sub() info.Close())
             Assert.True(WaitFor(Function() info.IsDisposed))
