@@ -12,8 +12,9 @@ Public Class ProtectedPasswordKey
         Dim infile As IsolatedStorageFileStream
 
         Try
-            ' FileMode.Open throws FileNotFoundException, an IOException, when no key exists yet,
-            ' which sends execution to the branch that creates one.
+            ' FileMode.Open throws FileNotFoundException or DirectoryNotFoundException when no key
+            ' exists yet, which sends execution to the branch that creates one. Any other IO error
+            ' is passed on, so an existing key is never replaced.
             infile = New IsolatedStorageFileStream("RDTabs/key.dat", FileMode.[Open], FileAccess.Read, store)
             Dim reader As New BinaryReader(infile)
             ' This reads at most 1024 bytes, so a shorter file yields a shorter key.
@@ -21,7 +22,7 @@ Public Class ProtectedPasswordKey
             reader.Close()
             infile.Close()
 
-        Catch ioe As IOException
+        Catch ioe As IOException When Not store.FileExists("RDTabs/key.dat")
             'file is being created.
             store.CreateDirectory("RDTabs")
             Dim outFile As New IsolatedStorageFileStream("RDTabs/key.dat", FileMode.Create, FileAccess.Write, store)
