@@ -14,7 +14,7 @@ Public Class About
     End Sub
 
     Private Sub LinkLabelHomePage2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabelHomePage2.MouseEnter
-        ToolTip1.Show("http://www.homepage.example", Me.LinkLabelHomePage)
+        ToolTip1.Show("http://www.homepage.example", Me.LinkLabelHomePage2)
 
     End Sub
 

@@ -173,6 +173,7 @@ Public Class SelectRedirectDrives
             Thread.Sleep(5)
         End While
         pleaseWait.Hide()
+        pleaseWait.Dispose()
     End Sub
 
     Private Sub LinkLabelSelectAll_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabelSelectAll.LinkClicked
