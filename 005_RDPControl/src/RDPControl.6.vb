@@ -239,7 +239,7 @@ Partial Public Class RDPControl
                         CType(AxMsRdpClientTerminal.GetOCX(), MSTSCLib.IMsRdpClientNonScriptable3).DriveCollection.DriveByIndex(CType(driveCounter, UInt32)).RedirectionState = True
                     ElseIf driveSortOrderMatch Then
                         'If the two collections match, use that for the index letters
-                        If _selectedRedirectDrives.Contains(computerDrivesAlphabet(driveCounter)) Then
+                        If _selectedRedirectDrives.ToUpper.Contains(computerDrivesAlphabet(driveCounter)) Then
                             CType(AxMsRdpClientTerminal.GetOCX(), MSTSCLib.IMsRdpClientNonScriptable3).DriveCollection.DriveByIndex(CType(driveCounter, UInt32)).RedirectionState = True
                         Else
                             CType(AxMsRdpClientTerminal.GetOCX(), MSTSCLib.IMsRdpClientNonScriptable3).DriveCollection.DriveByIndex(CType(driveCounter, UInt32)).RedirectionState = False
@@ -337,7 +337,7 @@ Partial Public Class RDPControl
                 Else
                     'Check if all devices are to be redirected (a string with four dashes '----')
                     For Each device As String In Me._selectedRedirectDevices
-                        ' A "----" entry selects all devices, including ones plugged in later.
+                        ' A "----" entry is the dialog's Dynamic row: devices plugged in later.
                         If device = "----" Then
                             CType(AxMsRdpClientTerminal.GetOCX(), MSTSCLib.IMsRdpClientNonScriptable3).RedirectDynamicDevices = True
                             _areDevicesRedirected = True

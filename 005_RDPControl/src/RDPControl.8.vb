@@ -247,6 +247,7 @@ Inherits System.Windows.Forms.UserControl
          'Change settings on dialog (AX) from data in the new object.
          SetConnectToDialogFromProperties(newForm.ConnectionProperties)
       End If
+      newForm.Dispose()
    End Sub
 
    ''' <summary>
