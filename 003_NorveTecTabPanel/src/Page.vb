@@ -73,7 +73,7 @@ Public Class Page
 
         ' If a listener cancels, both flags are cleared and the page counts as open again.
         If Not e.Cancel Then ' So when you set cancel to true, nothing will happens, unless u want him to snap to you again. (It will go in a Closing - Closed loop !)
-            If enqueueRDPControl Then
+            If enqueueRDPControl AndAlso _rdpRef IsNot Nothing Then
                 ' The session is disconnected before Closed is raised, so Closed handlers see it
                 ' already shut down.
                 RDPRef.SuspendTimersAndRDPAndDisconnect() ' **** Disconnect all deactivated systems ****

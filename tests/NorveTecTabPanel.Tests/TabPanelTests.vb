@@ -172,6 +172,10 @@ Public Class TabPanelTests
         Click(g, MouseButtons.Left, CloseX(g))
         Assert.DoesNotContain(closed, g.Pages)
         Assert.Null(closed.RDPRef)
+        closed.UnClosePage() 'back in the pane with no session, it closes again
+        g.AddPage(closed)
+        Click(g, MouseButtons.Left, CloseX(g))
+        Assert.DoesNotContain(closed, g.Pages)
         Click(g, MouseButtons.Middle, Mid(g.Pages(0).TabHitRectangle))
         Assert.Equal({"Server 2", "Server 3", "Server 4"}, g.Pages.Select(Function(p) p.Name))
         g.ActivePage.RDPRef.CallClose()
