@@ -201,9 +201,9 @@ Public Class Page
     End Sub
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' This is a bit test, so Tab combined with modifiers such as Shift also matches. The key
-        ' is still handed to the base class.
-        If ((keyData And Windows.Forms.Keys.Tab) = Windows.Forms.Keys.Tab) Then
+        ' The modifiers are masked off, so Tab combined with modifiers such as Shift also matches.
+        ' The key is still handed to the base class.
+        If ((keyData And Windows.Forms.Keys.KeyCode) = Windows.Forms.Keys.Tab) Then
             RaiseEvent PageReceivedFocus(Me, EventArgs.Empty)
         End If
 
