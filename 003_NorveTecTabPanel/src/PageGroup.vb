@@ -194,6 +194,11 @@ Public Class PageGroup
     End Sub
 
     Private Sub PanelTabs_DragLeave(sender As Object, e As System.EventArgs) Handles PanelTabs.DragLeave
+        ' A drag that leaves or is cancelled over a scroll arrow ends its scrolling, as a drop does.
+        TimerScrollLeft.Stop()
+        TimerScrollRight.Stop()
+        _okayToScrollLeft = False
+        _okayToScrollRight = False
         _currentMouseDragState = MouseDragState.DoNotMove
         PanelTabs.Refresh()
     End Sub
@@ -228,7 +233,7 @@ Public Class PageGroup
                         If pdd.PageDragging IsNot _pages(_pages.Count - 1) Then
                             'we checked _pages.Count>=1, making sure the Items(Count-1) actually exists
                             pdd.OldPageGroupOwner.RemovePage(pdd.PageDragging, True)
-                            AddPage(pdd.PageDragging, True)
+                            InsertPage(_pages.Count, pdd.PageDragging, True) 'last, wherever new pages go
                         End If
                     End If
 
@@ -938,43 +943,46 @@ Public Class PageGroup
         Dim screenAtC As Screen
         Dim showX As Integer = 0
         Dim showY As Integer = 0
+        ' Screen coordinates throughout: the strip and the new-tab button as they sit on screen.
+        Dim strip As Rectangle = PanelTabs.RectangleToScreen(PanelTabs.ClientRectangle)
+        Dim hit As Rectangle = PanelTabs.RectangleToScreen(_newTabHitRectangle)
 
         ' The two screens under the strip's top-left and top-right corners are found, so the menu
         ' can be kept on screen when the strip spans monitors.
-        screenAtA = Screen.FromPoint(New Point(PanelTabs.Left, PanelTabs.Top))
-        screenAtB = Screen.FromPoint(New Point(PanelTabs.Right, PanelTabs.Top))
+        screenAtA = Screen.FromPoint(New Point(strip.Left, strip.Top))
+        screenAtB = Screen.FromPoint(New Point(strip.Right, strip.Top))
 
         ContextMenuStripIcon.Hide()
         ContextMenuStripAdd.Hide()
 
         ' The left edge of the menu is moved so the menu fits within the right edge of screen B,
         ' or pulled to the left edge of screen A.
-        If _newTabHitRectangle.Left + ContextMenuStripAdd.Width > screenAtB.Bounds.Right Then
+        If hit.Left + ContextMenuStripAdd.Width > screenAtB.Bounds.Right Then
             'if cursor is to close to the right, shift left
             showX = screenAtB.Bounds.Right - ContextMenuStripAdd.Width
-        ElseIf _newTabHitRectangle.Left < screenAtA.Bounds.Left Then
+        ElseIf hit.Left < screenAtA.Bounds.Left Then
             'if cursor is to close to the left, shift right
             showX = screenAtA.Bounds.Left
         Else
             'if cursor is as close to the left as is decent...
-            showX = _newTabHitRectangle.Left
+            showX = hit.Left
         End If
 
         ' The vertical check uses the screen under the chosen X. When the menu would run off the
         ' bottom, it is placed so its bottom lines up with the strip's bottom.
-        screenAtC = Screen.FromPoint(New Point(showX, PanelTabs.Top))
-        If _newTabHitRectangle.Top + _newTabHitRectangle.Height + ContextMenuStripAdd.Height > screenAtC.Bounds.Bottom Then
+        screenAtC = Screen.FromPoint(New Point(showX, strip.Top))
+        If hit.Top + hit.Height + ContextMenuStripAdd.Height > screenAtC.Bounds.Bottom Then
             'if shifting down puts me over the edge, just move it up 
-            showY = PanelTabs.Bottom - ContextMenuStripAdd.Height
-        ElseIf _newTabHitRectangle.Top + _newTabHitRectangle.Height < screenAtC.Bounds.Top Then
+            showY = strip.Bottom - ContextMenuStripAdd.Height
+        ElseIf hit.Top + hit.Height < screenAtC.Bounds.Top Then
             'this is an edge case. even with a resizablr window and moving tabs there is a very limited set of possible screen rct overalps that can screw up showing the context menu when the tab is too close to the bottom of the screen.
             showY = screenAtB.Bounds.Top
         Else
             'screen is not near overlap issues. show it like this.
-            showY = _newTabHitRectangle.Top + _newTabHitRectangle.Height
+            showY = hit.Top + hit.Height
         End If
 
-        ContextMenuStripAdd.Show(PanelTabs, New Point(showX, showY))
+        ContextMenuStripAdd.Show(New Point(showX, showY))
         _newTabBoxHighlight = True 'sets graphics so the icon looks depressed
         PanelTabs.Refresh()
         'Focus to the contextmenu so that leftarrow and rightarrow key open and close menus
