@@ -456,9 +456,10 @@ Public Class PageGroupSplitter
                     newOrientation = CType(GetPanel1(), PageGroupSplitter).Orientation
                     ' Emptying the survivor removes its handlers from p1 and p2 and detaches them.
                     ' This keeps them from being wired to two splitters when SetPanel1 and
-                    ' SetPanel2 here hook them again.
-                    CType(GetPanel1(), PageGroupSplitter).SetPanel1()
+                    ' SetPanel2 here hook them again. Panel2 is emptied first, so SetPanel1 finds
+                    ' nothing there to promote.
                     CType(GetPanel1(), PageGroupSplitter).SetPanel2()
+                    CType(GetPanel1(), PageGroupSplitter).SetPanel1()
                     IsSplit = True 'before Orientation, so Mono's SplitContainer places the bar anew
                     Orientation = newOrientation
                     SetPanel1(p1)
@@ -472,6 +473,7 @@ Public Class PageGroupSplitter
                     CType(GetPanel1(), PageGroupSplitter).SetPanel1()
                     CType(GetPanel1(), PageGroupSplitter).SetPanel2()
                     SetPanel1(x)
+                    SetPanel2() 'an emptied child left in Panel2 is unhooked and removed
                     IsSplit = False
                 End If
                 ' The tree changed shape, so focus is recomputed from the root down, using each
