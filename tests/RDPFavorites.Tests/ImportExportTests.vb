@@ -96,6 +96,7 @@ Public Class ImportExportTests
         Assert.Equal(5, Text.RegularExpressions.Regex.Matches(written, "<FavoriteExportable>").Count)
         Assert.Contains("twin2.lan", written)
         Assert.DoesNotContain("pwB", written)
+        Assert.Equal("pwB", New FavoritesExportable(Sample()).Item(0).Password)
     End Sub
 
     <Theory>

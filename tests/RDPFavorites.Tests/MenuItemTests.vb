@@ -24,6 +24,8 @@ Public Class MenuItemTests
         MenuOf(item).Items("OpenInNewTabPaneToTheRightToolStripMenuItem").PerformClick()
         Assert.Equal(EventArgsLaunchFolder.RDPOpenWhere.NewPaneToTheRight, got.OpenWhere)
         Assert.Equal("ROOT\Work", got.EncodedFolderPath)
+        item.FolderName = "Lab"
+        Assert.Equal("Folder: Lab", MenuOf(item).Items("LabelToolStripMenuItem").Text)
     End Sub
 
     <Fact>
