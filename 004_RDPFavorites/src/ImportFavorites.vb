@@ -238,8 +238,11 @@ Public Class ImportFavorites
                 Dim sr As New System.IO.StreamReader(Me.OpenFileDialogImport.FileName)
                 ' This replaces the whole favorites object with the file contents and does no
                 ' version check. Any read or parse error goes to the outer catch.
-                _favoritesList = xs.Deserialize(sr)
-                sr.Close()
+                Try
+                    _favoritesList = xs.Deserialize(sr)
+                Finally
+                    sr.Close()
+                End Try
             ElseIf Microsoft.VisualBasic.Right(Me.OpenFileDialogImport.FileName, 4).ToUpper = ".CSV" Then
                 Dim args As New GetDefaultConnectionProperties_EventArgs
                 Dim commaComponent As New ImportCSV
@@ -255,6 +258,7 @@ Public Class ImportFavorites
                     If args2.Cancel Then
                         Me.DialogResult = DialogResult.Cancel
                         Me.Close()
+                        Return True
                     End If
 
                     'Populate the list of favorites by creating new RDPConnectionProperties objects and adding them to the Favorites object.
