@@ -577,9 +577,10 @@ Public Class RemoteComputerInfoControl
         LogOffToolStripMenuItem.Enabled = False
 
         ' A session thread that is still alive (running or sleeping in the clean-up wait) blocks a
-        ' new listing. The current generation number is reused, so the ping thread and network
-        ' labels keep updating.
-        If _sessionThread Is Nothing OrElse Not _sessionThread.IsAlive Then
+        ' new listing, and so does a scan thread that has yet to start its own. The current
+        ' generation number is reused, so the ping thread and network labels keep updating.
+        If (_sessionThread Is Nothing OrElse Not _sessionThread.IsAlive) _
+        AndAlso (_scanThread Is Nothing OrElse Not _scanThread.IsAlive) Then
             ThreadClearListViewItems(Me.ListViewTSEnumeration, _threadInvokeCount)
             ThreadTSScanPanels(False, True, _threadInvokeCount)
             _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions)) With {.IsBackground = True}

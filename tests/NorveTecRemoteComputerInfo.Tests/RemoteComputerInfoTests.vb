@@ -145,7 +145,12 @@ Public Class RemoteComputerInfoTests
     Public Sub R7_RefreshByButtonMenuAndF5()
         Dim dialog As RemoteComputerInfoDialog = Open()
         Dim control As RemoteComputerInfoControl = dialog.RemoteComputerInfoControl1
+        ' Refreshed before the scan has started its own listing: still one listing.
+        Threading.Thread.Sleep(200)
+        control.ButtonRefresh.PerformClick()
         Assert.True(Listed(dialog, 3))
+        Pump(500)
+        Assert.Equal(3, control.ListViewTSEnumeration.Items.Count)
         Dim lines As List(Of String) = File.ReadAllLines(Table(".sessions")).ToList
         For Each refresh As Action In New Action() {
                 Sub() control.ButtonRefresh.PerformClick(),
