@@ -862,12 +862,9 @@ Public Class RemoteComputerInfoControl
         Try
             myProcess.Start()
         Catch ex As ComponentModel.Win32Exception
-            ' User choose Cancel
-            If Runtime.InteropServices.Marshal.GetLastWin32Error = 0 Then
-                ' A Win32Exception with a last error of 0 is treated as the user declining the
-                ' prompt, and in that case Close is not raised.
-                processStarted = False
-            End If
+            ' The user declined the prompt, or rdrci.exe could not be started: no elevated copy
+            ' runs, so Close is not raised.
+            processStarted = False
         End Try
 
         myProcess = Nothing

@@ -140,12 +140,9 @@ Public Class RemoteComputerInfoDialog
                                 Try
                                     eleUAC.Start()
                                 Catch ex As System.ComponentModel.Win32Exception
-                                    ' A last error of 0 is taken as the user declining the
-                                    ' elevation prompt.
-                                    If System.Runtime.InteropServices.Marshal.GetLastWin32Error() = 0 Then
-                                        'User clicked no on the UAC dialog
-                                        connectRD = False
-                                    End If
+                                    ' No elevated instance runs: the user declined the elevation
+                                    ' prompt, or rdrci.exe could not be started.
+                                    connectRD = False
                                 End Try
 
                                 If connectRD = False Then
