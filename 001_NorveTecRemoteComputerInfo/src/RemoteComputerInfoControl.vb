@@ -170,6 +170,7 @@ Public Class RemoteComputerInfoControl
                 Else
                     ThreadSetText(Me.LabelServerPortStatus, "Cannot open", iCallCount)
                 End If
+                rdpConnection.Close()
             Catch ex As Exception
                 ThreadSetText(Me.LabelServerPortStatus, "Cannot open", iCallCount)
             End Try
@@ -340,6 +341,7 @@ Public Class RemoteComputerInfoControl
                     If impersonationContext IsNot Nothing Then impersonationContext.Undo()
                 Catch ex As Exception
                 End Try
+                userTokenX.Close()
 
             End Try
 
@@ -703,6 +705,7 @@ Public Class RemoteComputerInfoControl
             End Try
 
         End If
+        userTokenX.Close()
 
     End Sub
 
@@ -752,6 +755,7 @@ Public Class RemoteComputerInfoControl
 
             End If
         End If
+        userTokenX.Close()
 
     End Sub
 
@@ -801,6 +805,7 @@ Public Class RemoteComputerInfoControl
 
             End If
         End If
+        userTokenX.Close()
 
     End Sub
 
