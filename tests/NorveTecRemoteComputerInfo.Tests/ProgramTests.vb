@@ -60,6 +60,7 @@ Public Class ProgramTests
             Assert.True(WindowShown("^Error$"))
             Assert.False(p.HasExited)
             p.Kill()
+            p.WaitForExit() 'so Dispose does not kill it again while it is being reaped
         Next
     End Sub
 
