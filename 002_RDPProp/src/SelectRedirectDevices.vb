@@ -20,7 +20,7 @@ Public Class SelectRedirectDevices
         Next
     End Sub
 
-    Private Sub SelectRedirectDrives_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SelectRedirectDevices_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim dynamicItem As New ListViewItem(New String() {"", "----", "Dynamic", "Devices added while connected"})
         Dim deviceI As DeviceInfo
         Dim listViewI As ListViewItem
