@@ -32,7 +32,7 @@ Public Class TitleXlate
     ''' </summary>
     Public Shared Function Parse(ByVal s As String, ByVal d As TitleData, ByVal len As Integer) As String
         Dim newTitle As String = ""
-        For i As Integer = CInt(0) To CInt(s.Length - 1)
+        For i As Integer = 0 To s.Length - 1
             If s.Chars(i) = "%"c Then
                 If (i + 1) < s.Length Then
                     Select Case Char.ToUpper(s.Chars(i + 1))
