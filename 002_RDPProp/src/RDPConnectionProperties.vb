@@ -153,7 +153,7 @@ Public Class RDPConnectionProperties
         Me.DesktopDisplayMode = Enums.DisplayMode.Custom
         Me.ScaleDesktopToFit = False
         Me.HideStatusBar = False
-        Me.BitDepth = 0
+        Me.BitDepth = Enums.RDPColorDepth.ColorDepthNotSpecified
         Me.AudioRedirectionMode = Enums.RDPAudioRedirection.RedirectToClient
         Me.KeyboardHookMode = Enums.RDPKeyboardHookMode.OnlyLocal
         Me.ResourceDrives = False
