@@ -213,7 +213,7 @@ End Class
         Get
             ' Always the current version, whatever was read, so saving any instance stamps the
             ' current version into the attribute.
-            Return "XML00002"
+            Return ExportFavorites.__XML_VERSION
         End Get
         Set(ByVal value As String)
             ' Reading a file lands here and keeps the file's version separately, because the
