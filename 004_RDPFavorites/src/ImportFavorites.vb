@@ -146,13 +146,13 @@ Public Class ImportFavorites
                         rd.IV = br.ReadBytes(lengthnum)
 
                         'Get the Password
-                        Dim code As New EnterPassword("Enter the password used to encrypt the file:")
-                        If code.ShowDialog() = DialogResult.Cancel Then
+                        Dim passwordDialog As New EnterPassword("Enter the password used to encrypt the file:")
+                        If passwordDialog.ShowDialog() = DialogResult.Cancel Then
                             Return False
                         End If
                         ' The key is derived to exactly the length from the header, so it matches
                         ' the KeySize set above.
-                        rd.Key = RDPFavorites.Utility.StrToKey(code.TextBoxPassword.Text, lengthnum)
+                        rd.Key = RDPFavorites.Utility.StrToKey(passwordDialog.TextBoxPassword.Text, lengthnum)
 
                         'Create a new CryptoStream to perform the decryption.
                         Dim encStream As New Security.Cryptography.CryptoStream(fs, rd.CreateDecryptor(rd.Key, rd.IV), Security.Cryptography.CryptoStreamMode.Read)
