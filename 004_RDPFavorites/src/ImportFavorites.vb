@@ -245,17 +245,17 @@ Public Class ImportFavorites
                 End Try
             ElseIf Microsoft.VisualBasic.Right(Me.OpenFileDialogImport.FileName, 4).ToUpper = ".CSV" Then
                 Dim args As New GetDefaultConnectionProperties_EventArgs
-                Dim commaComponent As New ImportCSV
+                Dim csvDialog As New ImportCSV
                 ' Handlers run synchronously. DefaultConnectionProperties must be filled in before
                 ' ImportCSVFile and the constructor below read it.
                 RaiseEvent GetDefaultConnectionProperties(Me, args)
-                commaComponent.DefaultConnectionProperties = args.DefaultConnectionProperties
-                commaComponent.ImportCSVFile(Me.OpenFileDialogImport.FileName)
-                If commaComponent.ShowDialog() = DialogResult.OK Then
-                    Dim args2 As New SelectFavoriteFolder_EventArgs
-                    RaiseEvent SelectFavoriteFolder(Me, args2)
+                csvDialog.DefaultConnectionProperties = args.DefaultConnectionProperties
+                csvDialog.ImportCSVFile(Me.OpenFileDialogImport.FileName)
+                If csvDialog.ShowDialog() = DialogResult.OK Then
+                    Dim folderArgs As New SelectFavoriteFolder_EventArgs
+                    RaiseEvent SelectFavoriteFolder(Me, folderArgs)
 
-                    If args2.Cancel Then
+                    If folderArgs.Cancel Then
                         Me.DialogResult = DialogResult.Cancel
                         Me.Close()
                         Return True
@@ -265,39 +265,39 @@ Public Class ImportFavorites
                     '  Use some of the defaults from the default connection properties object just to fill in a few properties that are required
                     '  but not provided in the CSV file.
                     _favoritesList.Clear()
-                    For Each lvi As ListViewItem In commaComponent.ListViewImport.Items
+                    For Each lvi As ListViewItem In csvDialog.ListViewImport.Items
                         ' Each favorite starts from the default connection properties and then
                         ' gets the CSV values. Properties that the CSV does not supply keep their
                         ' defaults.
-                        Dim rdpleprop As New RDPProp.RDPConnectionProperties(args.DefaultConnectionProperties)
+                        Dim csvFavorite As New RDPProp.RDPConnectionProperties(args.DefaultConnectionProperties)
 
-                        rdpleprop.EncodedFavoriteFolderPath = args2.EncodedFavoriteFolderPath
-                        rdpleprop.FavoriteName = lvi.SubItems(0).Text
-                        rdpleprop.ServerName = lvi.SubItems(1).Text
+                        csvFavorite.EncodedFavoriteFolderPath = folderArgs.EncodedFavoriteFolderPath
+                        csvFavorite.FavoriteName = lvi.SubItems(0).Text
+                        csvFavorite.ServerName = lvi.SubItems(1).Text
                         ' Int32.Parse and Boolean.Parse throw on text they cannot read. The outer
                         ' catch reports the error and returns False, so the file prompt is shown
                         ' again.
-                        rdpleprop.RDPPort = Int32.Parse(lvi.SubItems(2).Text)
-                        rdpleprop.UserName = lvi.SubItems(3).Text
-                        rdpleprop.SetPassword(lvi.SubItems(4).Text)
-                        rdpleprop.DomainName = lvi.SubItems(5).Text
-                        rdpleprop.ConnectToConsole = Boolean.Parse(lvi.SubItems(6).Text)
+                        csvFavorite.RDPPort = Int32.Parse(lvi.SubItems(2).Text)
+                        csvFavorite.UserName = lvi.SubItems(3).Text
+                        csvFavorite.SetPassword(lvi.SubItems(4).Text)
+                        csvFavorite.DomainName = lvi.SubItems(5).Text
+                        csvFavorite.ConnectToConsole = Boolean.Parse(lvi.SubItems(6).Text)
                         ' The network level authentication value comes from column 8, while column
                         ' 7 holds the authentication level.
-                        rdpleprop.NetworkLevelAuthentication = Boolean.Parse(lvi.SubItems(8).Text)
+                        csvFavorite.NetworkLevelAuthentication = Boolean.Parse(lvi.SubItems(8).Text)
 
                         ' Any unrecognized authentication text, including an empty cell, becomes
                         ' Attempt.
                         Select Case lvi.SubItems(7).Text
                             Case "Legacy RDP"
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None
+                                csvFavorite.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.None
                             Case "Require TLS"
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require
+                                csvFavorite.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require
                             Case Else
-                                rdpleprop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Attempt
+                                csvFavorite.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Attempt
                         End Select
 
-                        _favoritesList.Add(rdpleprop)
+                        _favoritesList.Add(csvFavorite)
                     Next
                 Else
                     Me.DialogResult = DialogResult.Cancel
