@@ -9,14 +9,14 @@ Module Utility
     ''' 69, 69.
     ''' </summary>
     Function StrToKey(ByVal str As String, ByVal size As Integer) As Byte()
-        Dim strRes(size - 1) As Byte
-        For i As Integer = 0 To strRes.Length - 1
+        Dim keyBytes(size - 1) As Byte
+        For i As Integer = 0 To keyBytes.Length - 1
             If i < str.Length Then
-                strRes(i) = Asc(str(i))
+                keyBytes(i) = Asc(str(i))
             Else
-                strRes(i) = 69
+                keyBytes(i) = 69
             End If
         Next
-        Return strRes
+        Return keyBytes
     End Function
 End Module
