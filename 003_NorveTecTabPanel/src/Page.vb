@@ -254,8 +254,7 @@ Public Class Page
             Return Me._rdpRef.GetConnectionWindowSize()
         Else
             ' With no session, a fixed 10 x 10 size is returned.
-            Dim s As New Size(10, 10)
-            Return s
+            Return New Size(10, 10)
         End If
     End Function
 
