@@ -326,12 +326,12 @@ Public Class PageGroup
 
 
         ElseIf _okayToClose AndAlso e.Button = Windows.Forms.MouseButtons.Middle AndAlso _activePage.TabHitRectangle.Contains(e.X, e.Y) Then
-            Dim Y As New YesOrNoEventArgs
+            Dim mayClose As New YesOrNoEventArgs
             ' MayIMiddleClickClose is asked again on release, so a handler can refuse between
             ' press and release.
-            RaiseEvent MayIMiddleClickClose(Me, Y)
+            RaiseEvent MayIMiddleClickClose(Me, mayClose)
 
-            If Y.Answer Then
+            If mayClose.Answer Then
                 ActivePage.Close(True, True)
             End If
 
@@ -383,9 +383,9 @@ Public Class PageGroup
 
         ElseIf e.Button = Windows.Forms.MouseButtons.Middle Then
             'is this a call for closing the tab by middle mouse button?
-            Dim Y As New YesOrNoEventArgs
-            RaiseEvent MayIMiddleClickClose(Me, Y)
-            If Y.Answer Then
+            Dim mayClose As New YesOrNoEventArgs
+            RaiseEvent MayIMiddleClickClose(Me, mayClose)
+            If mayClose.Answer Then
                 For Each p As Page In _pages
                     If p.GetType IsNot GetType(Page_NewTab) Then
                         If p.TabHitRectangle.Contains(e.X, e.Y) Then
