@@ -641,15 +641,15 @@ Public Class PageGroup
         Set(value As Boolean)
 
             'Remove the new tab button "Page_NewTab"
-            Dim nta As New List(Of Page)
+            Dim newTabPages As New List(Of Page)
             ' Every placeholder is removed first, so toggling the setting never leaves two.
             For Each p As Page In _pages
-                If p.GetType Is GetType(Page_NewTab) Then nta.Add(p)
+                If p.GetType Is GetType(Page_NewTab) Then newTabPages.Add(p)
             Next
-            For Each np In nta
-                _pages.Remove(np)
+            For Each newTabPage In newTabPages
+                _pages.Remove(newTabPage)
             Next
-            nta.Clear()
+            newTabPages.Clear()
 
             ' On the left the button lives in the left toolbox and needs no placeholder page. On
             ' the right it is drawn as a trailing Page_NewTab and the left toolbox width drops to
