@@ -938,9 +938,9 @@ Public Class PageGroup
     Private Sub Page_RequestOpenActiveTabPaneContextMenu(sender As Object, e As EventArgs)
 
         'set to show anyway
-        Dim screenAtA As Screen
-        Dim screenAtB As Screen
-        Dim screenAtC As Screen
+        Dim screenAtLeft As Screen
+        Dim screenAtRight As Screen
+        Dim screenAtShowX As Screen
         Dim showX As Integer = 0
         Dim showY As Integer = 0
         ' Screen coordinates throughout: the strip and the new-tab button as they sit on screen.
@@ -949,20 +949,20 @@ Public Class PageGroup
 
         ' The two screens under the strip's top-left and top-right corners are found, so the menu
         ' can be kept on screen when the strip spans monitors.
-        screenAtA = Screen.FromPoint(New Point(strip.Left, strip.Top))
-        screenAtB = Screen.FromPoint(New Point(strip.Right, strip.Top))
+        screenAtLeft = Screen.FromPoint(New Point(strip.Left, strip.Top))
+        screenAtRight = Screen.FromPoint(New Point(strip.Right, strip.Top))
 
         ContextMenuStripIcon.Hide()
         ContextMenuStripAdd.Hide()
 
-        ' The left edge of the menu is moved so the menu fits within the right edge of screen B,
-        ' or pulled to the left edge of screen A.
-        If hit.Left + ContextMenuStripAdd.Width > screenAtB.Bounds.Right Then
+        ' The left edge of the menu is moved so the menu fits within the right edge of
+        ' screenAtRight, or pulled to the left edge of screenAtLeft.
+        If hit.Left + ContextMenuStripAdd.Width > screenAtRight.Bounds.Right Then
             'if cursor is to close to the right, shift left
-            showX = screenAtB.Bounds.Right - ContextMenuStripAdd.Width
-        ElseIf hit.Left < screenAtA.Bounds.Left Then
+            showX = screenAtRight.Bounds.Right - ContextMenuStripAdd.Width
+        ElseIf hit.Left < screenAtLeft.Bounds.Left Then
             'if cursor is to close to the left, shift right
-            showX = screenAtA.Bounds.Left
+            showX = screenAtLeft.Bounds.Left
         Else
             'if cursor is as close to the left as is decent...
             showX = hit.Left
@@ -970,13 +970,13 @@ Public Class PageGroup
 
         ' The vertical check uses the screen under the chosen X. When the menu would run off the
         ' bottom, it is placed so its bottom lines up with the strip's bottom.
-        screenAtC = Screen.FromPoint(New Point(showX, strip.Top))
-        If hit.Top + hit.Height + ContextMenuStripAdd.Height > screenAtC.Bounds.Bottom Then
+        screenAtShowX = Screen.FromPoint(New Point(showX, strip.Top))
+        If hit.Top + hit.Height + ContextMenuStripAdd.Height > screenAtShowX.Bounds.Bottom Then
             'if shifting down puts me over the edge, just move it up 
             showY = strip.Bottom - ContextMenuStripAdd.Height
-        ElseIf hit.Top + hit.Height < screenAtC.Bounds.Top Then
+        ElseIf hit.Top + hit.Height < screenAtShowX.Bounds.Top Then
             'this is an edge case. even with a resizablr window and moving tabs there is a very limited set of possible screen rct overalps that can screw up showing the context menu when the tab is too close to the bottom of the screen.
-            showY = screenAtB.Bounds.Top
+            showY = screenAtRight.Bounds.Top
         Else
             'screen is not near overlap issues. show it like this.
             showY = hit.Top + hit.Height
