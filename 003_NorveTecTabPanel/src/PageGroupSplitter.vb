@@ -437,12 +437,12 @@ Public Class PageGroupSplitter
             Dim newOrientation As Orientation = Orientation.Vertical
             If GetPanel1().GetType() Is GetType(PageGroupSplitter) AndAlso GetPanel2().GetType() Is GetType(PageGroupSplitter) Then
                 If CType(GetPanel1(), PageGroupSplitter) Is CType(sender, PageGroupSplitter) Then 'Panel1 PGS is empty, shift P2 PGS to Panel1
-                    Dim z As PageGroupSplitter = CType(GetPanel2(), PageGroupSplitter)
-                    ' SetPanel2 unhooks z and collapses Panel2. SetPanel1(z) then unhooks the
-                    ' empty child and hooks z again, so z ends up with exactly one set of
-                    ' handlers.
+                    Dim survivor As PageGroupSplitter = CType(GetPanel2(), PageGroupSplitter)
+                    ' SetPanel2 unhooks survivor and collapses Panel2. SetPanel1(survivor) then
+                    ' unhooks the empty child and hooks survivor again, so survivor ends up with
+                    ' exactly one set of handlers.
                     SetPanel2()
-                    SetPanel1(z)
+                    SetPanel1(survivor)
                 End If
 
                 ' The survivor is folded into this node, so no split node is left holding a single
@@ -468,11 +468,11 @@ Public Class PageGroupSplitter
                 Else
                     ' Read the group before the survivor's SetPanel1 detaches and unhooks it; it
                     ' is then hooked to this node instead.
-                    Dim x As PageGroup = CType(CType(GetPanel1(), PageGroupSplitter).GetPanel1(), PageGroup)
+                    Dim survivorGroup As PageGroup = CType(CType(GetPanel1(), PageGroupSplitter).GetPanel1(), PageGroup)
                     'clean up the old control's event handlers
                     CType(GetPanel1(), PageGroupSplitter).SetPanel1()
                     CType(GetPanel1(), PageGroupSplitter).SetPanel2()
-                    SetPanel1(x)
+                    SetPanel1(survivorGroup)
                     SetPanel2() 'an emptied child left in Panel2 is unhooked and removed
                     IsSplit = False
                 End If
