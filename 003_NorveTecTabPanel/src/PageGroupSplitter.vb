@@ -509,11 +509,11 @@ Public Class PageGroupSplitter
                 If e.ThisPage IsNot Nothing AndAlso pg1.PageCountMinusNewTab < 2 Then Exit Sub 'its only tab: the pane stays as it is
                 Dim pg2 As PageGroup
                 'get a default set of PageGroupOptions so appropriate events are propagated
-                Dim pageGroupOptions As New PageGroupOptionsEventArgs()
+                Dim optionsArgs As New PageGroupOptionsEventArgs()
                 ' The options come from the host through the chain of RequestPageGroupOptions
                 ' relays up to the root splitter.
-                RaiseEvent RequestPageGroupOptions(Me, pageGroupOptions)
-                pg2 = New PageGroup(pageGroupOptions.Options)
+                RaiseEvent RequestPageGroupOptions(Me, optionsArgs)
+                pg2 = New PageGroup(optionsArgs.Options)
 
                 'if there is a detached tab to put in this pane, or not?
                 If Not e.ThisPage Is Nothing Then
