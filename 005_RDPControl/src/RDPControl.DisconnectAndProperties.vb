@@ -442,7 +442,7 @@ RedialFinished:
             Static proxyMDICompatibleAxControlParent As New Control 'this protects the ActiveX control from being destroyed when the MainTerminal's tab control goes out of view and this panel already has a tab on it.
             _terminalVisibility = value
             If value = True Then
-                ShowWindow(AxMsRdpClientTerminal.Handle, 9)
+                ShowWindow(AxMsRdpClientTerminal.Handle, SW_RESTORE)
                 SetAxControlSize()
                 ' The control is only moved back when it was parked on the proxy. Docking,
                 ' padding and margin are reset so that SetAxControlSize alone decides its
@@ -475,7 +475,7 @@ RedialFinished:
                     PanelTerminal.Controls.Remove(AxMsRdpClientTerminal)
                     proxyMDICompatibleAxControlParent.Controls.Add(AxMsRdpClientTerminal)
                 End If
-                ShowWindow(AxMsRdpClientTerminal.Handle, 6)
+                ShowWindow(AxMsRdpClientTerminal.Handle, SW_MINIMIZE)
                 ' This hides the bar directly instead of going through StatusBarVisible, so
                 ' _statusBarVisibility keeps its value and the bar can be restored when the
                 ' terminal is shown again.
