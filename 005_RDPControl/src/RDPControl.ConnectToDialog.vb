@@ -40,15 +40,15 @@ Partial Public Class RDPControl
         rp.DomainName = TextBoxDomain.Text
         ' Sizes below 200 are raised to 200, for example 150 becomes 200. No upper limit is
         ' applied here; the version limits are applied when the dialog is filled.
-        If CInt(NumericUpDownWidth.Value) >= 200 Then
+        If CInt(NumericUpDownWidth.Value) >= MinScreenX Then
             rp.DesktopWidth = CInt(NumericUpDownWidth.Value)
         Else
-            rp.DesktopWidth = 200
+            rp.DesktopWidth = MinScreenX
         End If
-        If CInt(NumericUpDownHeight.Value) >= 200 Then
+        If CInt(NumericUpDownHeight.Value) >= MinScreenY Then
             rp.DesktopHeight = CInt(NumericUpDownHeight.Value)
         Else
-            rp.DesktopHeight = 200
+            rp.DesktopHeight = MinScreenY
         End If
         ' Fit-to-tab-pane is the fallback when neither other option is checked.
         If RadioButtonCustomSize.Checked Then
@@ -157,11 +157,11 @@ Partial Public Class RDPControl
         TextBoxUsername.Text = prop.UserName
         TextBoxDomain.Text = prop.DomainName
         TextBoxPassword.Text = prop.GetDecryptedPassword
-        If prop.DesktopHeight < 200 Then
-            prop.DesktopHeight = 200
+        If prop.DesktopHeight < MinScreenY Then
+            prop.DesktopHeight = MinScreenY
         End If
-        If prop.DesktopWidth < 200 Then
-            prop.DesktopWidth = 200
+        If prop.DesktopWidth < MinScreenX Then
+            prop.DesktopWidth = MinScreenX
         End If
         ' Upper limits depend on the client version: MaxScreenX5/Y5 from version 5 on,
         ' MaxScreenX4/Y4 below it. They run after the 200 floor, so the result lies between 200

@@ -47,8 +47,8 @@ Public Class RDPControlPropertyEditor : Inherits RDPControl
 
 
         ' this is a workaround because I import greater than 1024 values sometimes
-        Me.NumericUpDownWidth.Maximum = 4096
-        Me.NumericUpDownHeight.Maximum = 2048
+        Me.NumericUpDownWidth.Maximum = MaxScreenX5
+        Me.NumericUpDownHeight.Maximum = MaxScreenY5
 
         Me.PanelConnecting.Enabled = False
         Me.PanelConnecting.Visible = False
