@@ -167,16 +167,16 @@ Partial Public Class RDPControl
         ' MaxScreenX4/Y4 below it. They run after the 200 floor, so the result lies between 200
         ' and the limit. The clamped values are written back onto prop itself, not just onto the
         ' controls.
-        If RDPVersion >= 5 AndAlso prop.DesktopHeight > MaxScreenY5 Then
+        If RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 AndAlso prop.DesktopHeight > MaxScreenY5 Then
             prop.DesktopHeight = MaxScreenY5
         End If
-        If RDPVersion >= 5 AndAlso prop.DesktopWidth > MaxScreenX5 Then
+        If RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 AndAlso prop.DesktopWidth > MaxScreenX5 Then
             prop.DesktopWidth = MaxScreenX5
         End If
-        If RDPVersion < 5 AndAlso prop.DesktopHeight > MaxScreenY4 Then
+        If RDPVersion < RDPProp.Enums.RDPVersionType.AX5 AndAlso prop.DesktopHeight > MaxScreenY4 Then
             prop.DesktopHeight = MaxScreenY4
         End If
-        If RDPVersion < 5 AndAlso prop.DesktopWidth > MaxScreenX4 Then
+        If RDPVersion < RDPProp.Enums.RDPVersionType.AX5 AndAlso prop.DesktopWidth > MaxScreenX4 Then
             prop.DesktopWidth = MaxScreenX4
         End If
         ' Clamping above uses the RDP limits, but the NumericUpDown has its own Minimum and
@@ -208,9 +208,9 @@ Partial Public Class RDPControl
             RadioButton8Bit.Checked = True : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
         ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.FifteenBit Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = True : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
-        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.TwentyFourBit And _RDPVersion >= 2 Then
+        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.TwentyFourBit And _RDPVersion >= RDPProp.Enums.RDPVersionType.AX2 Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = True : RadioButton32Bit.Checked = False
-        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.ThirtyTwoBit And _RDPVersion >= 5 Then
+        ElseIf prop.BitDepth = RDPProp.Enums.RDPColorDepth.ThirtyTwoBit And _RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 Then
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = False : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = True
         Else
             RadioButton8Bit.Checked = False : RadioButton15Bit.Checked = False : RadioButton16Bit.Checked = True : RadioButton24Bit.Checked = False : RadioButton32Bit.Checked = False
@@ -245,7 +245,7 @@ Partial Public Class RDPControl
         _selectedRedirectDevices = New Collections.Specialized.StringCollection
         If prop.ResourceDevicesList IsNot Nothing Then _selectedRedirectDevices.AddRange(prop.ResourceDevicesList.Cast(Of String).ToArray)
         ' Below version 5 the clipboard box is forced on, ignoring the stored value.
-        If RDPVersion >= 5 Then
+        If RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 Then
             CheckBoxClipboard.Checked = prop.ResourceClipboard
         Else
             CheckBoxClipboard.Checked = True
@@ -261,7 +261,7 @@ Partial Public Class RDPControl
         CheckBoxDesktopComposition.Checked = prop.DisplayDesktopComposition
 
         ' standard security type options in RDP4/5/6
-        If _RDPVersion >= 4 Then
+        If _RDPVersion >= RDPProp.Enums.RDPVersionType.AX4 Then
             If prop.AuthenticationLevel = RDPProp.Enums.RDPAuthLevel.Require Then
                 RadioButtonSecurityTLSRequried.Checked = True
                 RadioButtonSecurityTLSAttempt.Checked = False
@@ -486,7 +486,7 @@ Partial Public Class RDPControl
     Private Sub CheckBoxDevices_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxDevices.CheckedChanged
         ' The selection button is enabled only from version 5 on; below that it stays disabled
         ' even when the box is checked.
-        If RDPVersion >= 5 Then
+        If RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 Then
             ButtonSelectDevices.Enabled = CheckBoxDevices.Checked
         Else
             ButtonSelectDevices.Enabled = False
@@ -495,7 +495,7 @@ Partial Public Class RDPControl
 
     Private Sub CheckBoxDiskDrives_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBoxDiskDrives.CheckedChanged
         ' Same version rule as the device selection button.
-        If RDPVersion >= 5 Then
+        If RDPVersion >= RDPProp.Enums.RDPVersionType.AX5 Then
             ButtonSelectDrives.Enabled = CheckBoxDiskDrives.Checked
         Else
             ButtonSelectDrives.Enabled = False

@@ -61,9 +61,8 @@ Partial Public Class RDPControl
             m_step.AppendLine("RDPControl.GetRDPDevices: Initialized device enumeration count.")
 
 
-            ' This compares the enum's numeric value, not a named member. Versions below 5 return
-            ' Nothing with no message shown.
-            If CInt(Me._RDPVersion) >= 5 Then
+            ' Versions below AX5 return Nothing with no message shown.
+            If Me._RDPVersion >= RDPVersionType.AX5 Then
                 m_step.AppendLine("RDPControl.GetRDPDevices: AX5 minimum version met.")
 
                 ' Detect device enumerator support.
