@@ -153,22 +153,17 @@ Partial Public Class RDPControl
     ''' terminal panel's AutoScrollMinSize.
     ''' </summary>
     Public Function GetConnectionWindowSize() As Size
-        Dim s As Size
-
         If Me.CurrentConnectionState = RDPProp.Enums.RDPConnectionState.Connected Then
 
-            s = New Size(_desktopSize.Width, _desktopSize.Height + GetStatusBarHeight)
-            Return s
+            Return New Size(_desktopSize.Width, _desktopSize.Height + GetStatusBarHeight)
 
         ElseIf Me.CurrentConnectionState = RDPProp.Enums.RDPConnectionState.Connecting Then
 
-            s = New Size(PanelConnecting.Width, PanelConnecting.Height + GetStatusBarHeight)
-            Return s
+            Return New Size(PanelConnecting.Width, PanelConnecting.Height + GetStatusBarHeight)
 
         Else
 
-            s = New Size(PanelTerminal.AutoScrollMinSize.Width, PanelTerminal.AutoScrollMinSize.Height + GetStatusBarHeight)
-            Return s
+            Return New Size(PanelTerminal.AutoScrollMinSize.Width, PanelTerminal.AutoScrollMinSize.Height + GetStatusBarHeight)
 
         End If
 
