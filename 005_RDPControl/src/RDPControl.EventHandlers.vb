@@ -187,11 +187,11 @@ Inherits System.Windows.Forms.UserControl
    ''' </remarks>
    Private Sub ComboBoxComputerAndTextBoxDomainAndTextBoxTSGatewayServer_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBoxComputer.KeyPress, TextBoxDomain.KeyPress, TextBoxTSGatewayServer.KeyPress
       'These keypresses are not considered valid for a computer name.
-      If System.Convert.ToChar(e.KeyChar).ToString() = " " Then
+      If e.KeyChar.ToString() = " " Then
          e.Handled = True
-      ElseIf System.Convert.ToChar(e.KeyChar).ToString() = "/" Then
+      ElseIf e.KeyChar.ToString() = "/" Then
          e.Handled = True
-      ElseIf System.Convert.ToChar(e.KeyChar).ToString() = "\" Then
+      ElseIf e.KeyChar.ToString() = "\" Then
          e.Handled = True
       End If
    End Sub
