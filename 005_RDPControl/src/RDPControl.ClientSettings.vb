@@ -177,7 +177,7 @@ Partial Public Class RDPControl
                 Dim rdpcontrolDrives As MSTSCLib.IMsRdpDriveCollection
                 Dim computerDrives As System.Collections.ObjectModel.ReadOnlyCollection(Of System.IO.DriveInfo)
                 Dim computerDrivesAlphabet As New List(Of Char)
-                Dim driveLetterNoAsciiLetter, driveLetterIndex As Integer
+                Dim computerDriveIndex, driveLetterIndex As Integer
                 Dim driveLetterAsciiLetter As Char
                 Dim driveLetter As String
                 Dim driveLetterMatch As String
@@ -199,10 +199,10 @@ Partial Public Class RDPControl
                     'Check if the two collections have variance in counts of drives
                     If computerDrives.Count = rdpcontrolDrives.DriveCount Then
                         'Check if the drive letters of both collections match
-                        For driveLetterNoAsciiLetter = 0 To computerDrives.Count - 1
+                        For computerDriveIndex = 0 To computerDrives.Count - 1
                             ' DriveInfo.Name has the form "C:\", so the colon is at index 1
                             ' and the letter before it gives a match string of "C:".
-                            driveLetter = computerDrives(driveLetterNoAsciiLetter).Name.ToUpper
+                            driveLetter = computerDrives(computerDriveIndex).Name.ToUpper
                             driveLetterIndex = driveLetter.LastIndexOf(":"c)
                             'Ensure that the alphabetic letter of the drive can be identified
                             If driveLetterIndex >= 1 Then
@@ -210,7 +210,7 @@ Partial Public Class RDPControl
                                 driveLetterAsciiLetter = Char.ToUpper(driveLetter.Chars(driveLetterIndex - 1))
                                 driveLetterMatch = driveLetterAsciiLetter & ":"
                                 'If the two collections do not match in order, do not use IndexOf to set redirect drives
-                                If rdpcontrolDrives.DriveByIndex(CType(driveLetterNoAsciiLetter, UInt32)).Name.ToUpper.Contains(driveLetterMatch) Then
+                                If rdpcontrolDrives.DriveByIndex(CType(computerDriveIndex, UInt32)).Name.ToUpper.Contains(driveLetterMatch) Then
                                     'If the computer drive matches the same index as the rdpcontrol drive, add the ascii letter to the array
                                     computerDrivesAlphabet.Add(driveLetterAsciiLetter)
                                 Else
