@@ -27,7 +27,7 @@ Partial Public Class RDPControl
         Dim screenWidth, screenHeight, screenDepth As Integer
         ' Collects the performance bits, which are written to PerformanceFlags once after the
         ' version-specific and common experience options have been added.
-        Dim _flags As Integer = 0
+        Dim performanceFlags As Integer = 0
 
         ''Set the last used AX settings using the dialog settings
         _lastAXConnectionProperties = Me.GetPropertiesFromConnectToDialog(Nothing)
@@ -365,12 +365,12 @@ Partial Public Class RDPControl
                 ' further down, which are set when a feature is unchecked. They are only
                 ' reachable for RDP5 and later. For example, font smoothing on with background
                 ' and themes off gives &H80 Or &H1 Or &H8 = &H89.
-                _flags = _flags Or &H80 'The official control does not have a flag for Font Smoothing
+                performanceFlags = performanceFlags Or &H80 'The official control does not have a flag for Font Smoothing
             End If
 
             'Experience - Desktop composition
             If CheckBoxDesktopComposition.Checked Then
-                _flags = _flags Or &H100 'The official control does not have a flag for desktop composition
+                performanceFlags = performanceFlags Or &H100 'The official control does not have a flag for desktop composition
             End If
 
         End If
@@ -452,30 +452,30 @@ Partial Public Class RDPControl
         'Experience - theme
         If Me.CheckBoxDesktopBackground.Checked = False Then
             ' These bits turn features off, so each is set when its box is cleared.
-            _flags = _flags Or &H1
+            performanceFlags = performanceFlags Or &H1
         End If
         If Me.CheckBoxShowContents.Checked = False Then
-            _flags = _flags Or &H2
+            performanceFlags = performanceFlags Or &H2
         End If
         If Me.CheckBoxMenuWindowAnimations.Checked = False Then
-            _flags = _flags Or &H4
+            performanceFlags = performanceFlags Or &H4
         End If
         If Me.CheckBoxThemes.Checked = False Then
-            _flags = _flags Or &H8
+            performanceFlags = performanceFlags Or &H8
         End If
 
         'Experience - cursor shadow
         'Experience - cursor blink
         If Me.CheckBoxCursorShadows.Checked = False Then
-            _flags = _flags Or &H20
+            performanceFlags = performanceFlags Or &H20
         End If
         If Me.CheckBoxCursorBlinking.Checked = False Then
-            _flags = _flags Or &H40
+            performanceFlags = performanceFlags Or &H40
         End If
         'Experience - Redirect Bitmap Cache
         AxMsRdpClientTerminal.AdvancedSettings2.BitmapPersistence = CheckBoxCacheBitmaps.Checked()
         'Must come after the font smoothing and desktop composition logic above
-        AxMsRdpClientTerminal.AdvancedSettings2.PerformanceFlags = _flags
+        AxMsRdpClientTerminal.AdvancedSettings2.PerformanceFlags = performanceFlags
 
         AxMsRdpClientTerminal.AdvancedSettings2.EnableAutoReconnect = False
         ' Compression comes from the properties snapshot taken at the start, not from a dialog
