@@ -54,7 +54,7 @@ Partial Public Class RDPControl
         Dim m_step As New StringBuilder
         m_step.AppendLine("RDPControl.GetRDPDevices: METHOD ENTERED.")
         Try
-            Dim L As New List(Of DeviceInfo)
+            Dim devices As New List(Of DeviceInfo)
             m_step.AppendLine("RDPControl.GetRDPDevices: Initialized device collection.")
 
             Dim idx As Integer = 0
@@ -94,23 +94,23 @@ Partial Public Class RDPControl
 
                     For n As Integer = 0 To idx
                         m_step.AppendLine("RDPControl.GetRDPDevices: Beginning device enumeration loop [" & n.ToString & "].")
-                        Dim I As New DeviceInfo
+                        Dim device As New DeviceInfo
                         m_step.AppendLine("RDPControl.GetRDPDevices: Initialized next device collection item [" & n.ToString & "].")
                         ' Each field fetches the OCX and the device again by index. n starts at 0,
                         ' so CUInt never sees a negative value.
-                        I.ID = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).DeviceInstanceId
+                        device.ID = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).DeviceInstanceId
                         m_step.AppendLine("RDPControl.GetRDPDevices: Set item ID [" & n.ToString & "].")
-                        I.Name = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).FriendlyName
+                        device.Name = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).FriendlyName
                         m_step.AppendLine("RDPControl.GetRDPDevices: Set item name [" & n.ToString & "].")
-                        I.Description = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).DeviceDescription
+                        device.Description = CType(Me.AxMsRdpClientTerminal.GetOCX(), IMsRdpClientNonScriptable3).DeviceCollection.DeviceByIndex(CUInt(n)).DeviceDescription
                         m_step.AppendLine("RDPControl.GetRDPDevices: Set item description [" & n.ToString & "].")
-                        L.Add(I)
+                        devices.Add(device)
                         m_step.AppendLine("RDPControl.GetRDPDevices: Adding item to collection [" & n.ToString & "].")
 
                     Next
 
                     m_step.AppendLine("RDPControl.GetRDPDevices: Returning device collection.")
-                    Return L.ToArray
+                    Return devices.ToArray
                 Else
                     m_step.AppendLine("RDPControl.GetRDPDevices: Device collection is NULL.")
                     MessageBox.Show("Unable to enumerate devices on your system.  You may not have permission.", "RD Tabs", MessageBoxButtons.OK, MessageBoxIcon.Error)
