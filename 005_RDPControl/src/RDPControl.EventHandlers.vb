@@ -999,8 +999,8 @@ Inherits System.Windows.Forms.UserControl
 
       Dim tsCommand As New RDPControlEventArgs_RequestTitleBarStyles
       Dim titleFields As New RDPProp.TitleXlate.TitleData(_lastAXConnectionProperties.FavoriteName, _lastAXConnectionProperties.ServerName, _lastAXConnectionProperties.UserName, _lastAXConnectionProperties.RDPPort, _lastAXConnectionProperties.AuthenticationLevel)
-      Dim dmcs As New RDPControlEventArgs_RequestMiscApplicationSettings
-      Dim dihif As New RDPControlEventArgs_DoIHaveInputFocus
+      Dim miscSettings As New RDPControlEventArgs_RequestMiscApplicationSettings
+      Dim inputFocus As New RDPControlEventArgs_DoIHaveInputFocus
 
       'Notify that the connection to the RDP terminal device is made.
       ConnectingAnimationStop()
@@ -1028,9 +1028,9 @@ Inherits System.Windows.Forms.UserControl
       _isPreConnecting = False
       _isAutoReconnecting = False
 
-      RaiseEvent RequestMiscApplicationSettings(Me, dmcs)
+      RaiseEvent RequestMiscApplicationSettings(Me, miscSettings)
       ' Focus is taken only if the host application allows it.
-      If dmcs.MayIStealFocusAfterConnecting Then
+      If miscSettings.MayIStealFocusAfterConnecting Then
          RaiseEvent SetFocusToMeNow(Me, EventArgs.Empty)
       End If
 
@@ -1041,10 +1041,10 @@ Inherits System.Windows.Forms.UserControl
       ' The MRU entry is the combo box text as typed, not ServerName from the stored properties.
       RaiseEvent AddToMRUServers(Me, New RDPControlEventArgs_AddToMRUServers(Me.ComboBoxComputer.Text))
 
-      RaiseEvent DoIHaveInputFocus(Me, dihif)
+      RaiseEvent DoIHaveInputFocus(Me, inputFocus)
       ' The ActiveX control is focused only when the parent reports that this control currently
       ' holds input focus.
-      If dihif.DoIHaveInputFocus Then
+      If inputFocus.DoIHaveInputFocus Then
          AxMsRdpClientTerminal.Focus()
       End If
 
