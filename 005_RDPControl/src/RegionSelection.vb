@@ -165,10 +165,10 @@ Partial Public Class RegionSelection
 
             ' The label box is 1 pixel wider and 3 taller than the measured text and sits 5 pixels
             ' down-right of the pointer, with the text at 7.
-            Dim pointString As SizeF = e.Graphics.MeasureString("(" & xSuppressed & ", " & ySuppressed & ")", SystemFonts.SmallCaptionFont)
+            Dim labelSize As SizeF = e.Graphics.MeasureString("(" & xSuppressed & ", " & ySuppressed & ")", SystemFonts.SmallCaptionFont)
 
-            e.Graphics.FillRectangle(_whiteAlphaBrush, xSuppressed + 5, ySuppressed + 5, pointString.Width + 1, pointString.Height + 3)
-            e.Graphics.DrawRectangle(Pens.DarkRed, xSuppressed + 5, ySuppressed + 5, pointString.Width + 1, pointString.Height + 3)
+            e.Graphics.FillRectangle(_whiteAlphaBrush, xSuppressed + 5, ySuppressed + 5, labelSize.Width + 1, labelSize.Height + 3)
+            e.Graphics.DrawRectangle(Pens.DarkRed, xSuppressed + 5, ySuppressed + 5, labelSize.Width + 1, labelSize.Height + 3)
             e.Graphics.DrawString("(" & xSuppressed & ", " & ySuppressed & ")", SystemFonts.SmallCaptionFont, Brushes.Black, xSuppressed + 7, ySuppressed + 7)
 
             ' With no selection rectangle, lines are drawn straight onto the device context;
