@@ -132,9 +132,8 @@ Partial Public Class RDPControl
     Private Function GetRDPAuthLevel() As RDPProp.Enums.RDPAuthLevel
         If _RDPVersion >= RDPVersionType.AX4 Then
 
-            ' Only these two levels are mapped. Any other value, and any version below
-            ' AX_ATTEMPTS_AUTHPOLICY, falls back to RDP_NO_AUTHENTICATION. AdvancedSettings4 is
-            ' also read late-bound.
+            ' Only these two levels are mapped. Any other value, and any version below AX4,
+            ' falls back to RDPAuthLevel.None. AdvancedSettings4 is also read late-bound.
             If AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.Attempt Then
                 Return RDPAuthLevel.Attempt
             ElseIf AxMsRdpClientTerminal.AdvancedSettings4.AuthenticationLevel = RDPAuthLevel.Require Then
