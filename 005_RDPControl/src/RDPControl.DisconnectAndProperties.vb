@@ -278,7 +278,6 @@ RedialFinished:
         StatusBarVisible = True
 
         'This may be improved once data is more visible on this screen.
-        'Added Enable = false
         AxMsRdpClientTerminal.Enabled = False
 
         RaiseEvent RequestMiscApplicationSettings(Me, tempRDPMiscApplicationSettings)
