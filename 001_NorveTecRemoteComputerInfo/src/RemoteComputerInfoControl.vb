@@ -32,7 +32,7 @@ Public Class RemoteComputerInfoControl
     ''' Invoke* callback applies its change only while that copy still matches. This keeps a thread
     ''' left over from an earlier scan from overwriting the display of a newer one.
     ''' </summary>
-    Private _threadInvokeCount As Integer = 0
+    Private _scanGeneration As Integer = 0
 
     Public Sub New()
 
@@ -105,7 +105,7 @@ Public Class RemoteComputerInfoControl
 
         ' Bumped after KillThreads, so any abort handlers of the old threads that run from now on
         ' carry a stale number, and their panel and label updates are ignored.
-        _threadInvokeCount += 1
+        _scanGeneration += 1
 
         ' The thread reads _scanServer and _rdpPort only after Start below, so setting them after
         ' creating the thread is still in time.
@@ -126,29 +126,29 @@ Public Class RemoteComputerInfoControl
 
     Private Sub ScanTerminalServer()
 
-        Dim iCallCount As Integer = _threadInvokeCount
+        Dim generation As Integer = _scanGeneration
 
         Try
-            ThreadClearListViewItems(Me.ListViewTSEnumeration, iCallCount)
-            ThreadTSScanPanels(False, True, iCallCount)
+            ThreadClearListViewItems(Me.ListViewTSEnumeration, generation)
+            ThreadTSScanPanels(False, True, generation)
 
-            ThreadSetText(Me.LabelServerDNSName, "Scanning...", iCallCount)
-            ThreadSetText(Me.LabelServerIPAddress, "Scanning...", iCallCount)
-            ThreadSetText(Me.LabelServerPortStatus, "Scanning...", iCallCount)
-            ThreadSetText(Me.LabelLastResponseTime, "N/A", iCallCount)
-            ThreadSetText(Me.LabelPacketLoss, "0%", iCallCount)
-            ThreadSetText(Me.LabelSuccessfulPings, "0 / 0", iCallCount)
+            ThreadSetText(Me.LabelServerDNSName, "Scanning...", generation)
+            ThreadSetText(Me.LabelServerIPAddress, "Scanning...", generation)
+            ThreadSetText(Me.LabelServerPortStatus, "Scanning...", generation)
+            ThreadSetText(Me.LabelLastResponseTime, "N/A", generation)
+            ThreadSetText(Me.LabelPacketLoss, "0%", generation)
+            ThreadSetText(Me.LabelSuccessfulPings, "0 / 0", generation)
 
             'DNS / IP Lookup:
             Try
                 Dim hostEntry As IPHostEntry = Dns.GetHostEntry(_scanServer)
-                ThreadSetText(Me.LabelServerDNSName, hostEntry.HostName, iCallCount)
+                ThreadSetText(Me.LabelServerDNSName, hostEntry.HostName, generation)
                 ' Only the first resolved address is shown. An empty address list throws here and
                 ' is reported the same way as a failed lookup.
-                ThreadSetText(Me.LabelServerIPAddress, hostEntry.AddressList(0).ToString(), iCallCount)
+                ThreadSetText(Me.LabelServerIPAddress, hostEntry.AddressList(0).ToString(), generation)
             Catch ex As Exception
-                ThreadSetText(Me.LabelServerDNSName, "Cannot resolve server name", iCallCount)
-                ThreadSetText(Me.LabelServerIPAddress, "Cannot resolve server IP Address", iCallCount)
+                ThreadSetText(Me.LabelServerDNSName, "Cannot resolve server name", generation)
+                ThreadSetText(Me.LabelServerIPAddress, "Cannot resolve server IP Address", generation)
             End Try
 
             'Begin pinging:
@@ -166,13 +166,13 @@ Public Class RemoteComputerInfoControl
                 ' "Cannot open".
                 Dim rdpConnection As New TcpClient(_scanServer, _rdpPort)
                 If rdpConnection.Connected Then
-                    ThreadSetText(Me.LabelServerPortStatus, "Accepting connections", iCallCount)
+                    ThreadSetText(Me.LabelServerPortStatus, "Accepting connections", generation)
                 Else
-                    ThreadSetText(Me.LabelServerPortStatus, "Cannot open", iCallCount)
+                    ThreadSetText(Me.LabelServerPortStatus, "Cannot open", generation)
                 End If
                 rdpConnection.Close()
             Catch ex As Exception
-                ThreadSetText(Me.LabelServerPortStatus, "Cannot open", iCallCount)
+                ThreadSetText(Me.LabelServerPortStatus, "Cannot open", generation)
             End Try
 
             ' The session listing starts only after the port check has finished.
@@ -183,16 +183,16 @@ Public Class RemoteComputerInfoControl
             Try
                 ' Reached when KillThreads aborts this scan. These updates show only if no newer
                 ' scan has bumped the generation number yet.
-                ThreadTSScanPanels(True, False, iCallCount)
-                ThreadSetText(Me.LabelServerDNSName, "Cannot resolve server name", iCallCount)
-                ThreadSetText(Me.LabelServerIPAddress, "Cannot resolve server IP Address", iCallCount)
-                ThreadSetText(Me.LabelServerPortStatus, "Cannot open", iCallCount)
+                ThreadTSScanPanels(True, False, generation)
+                ThreadSetText(Me.LabelServerDNSName, "Cannot resolve server name", generation)
+                ThreadSetText(Me.LabelServerIPAddress, "Cannot resolve server IP Address", generation)
+                ThreadSetText(Me.LabelServerPortStatus, "Cannot open", generation)
             Catch ex2 As Exception
             End Try
 
         Catch ex3 As Exception
 
-            ThreadTSScanPanels(True, False, iCallCount)
+            ThreadTSScanPanels(True, False, generation)
 
         End Try
 
@@ -200,7 +200,7 @@ Public Class RemoteComputerInfoControl
 
     Private Sub ScanTerminalServerSessions()
 
-        Dim iCallCount As Integer = _threadInvokeCount
+        Dim generation As Integer = _scanGeneration
 
         Try
 
@@ -211,8 +211,8 @@ Public Class RemoteComputerInfoControl
                 ' ends. A failed UAC detection is ignored and the query goes ahead.
                 If DetectUAC.IsUACEnabled AndAlso Not DetectUAC.IsElevated Then
 
-                    ThreadTSScanPanelsElevateNeeded(iCallCount)
-                    ThreadTSSDisableAllButtons(iCallCount)
+                    ThreadTSScanPanelsElevateNeeded(generation)
+                    ThreadTSSDisableAllButtons(generation)
                     Exit Sub
 
                 End If
@@ -282,7 +282,7 @@ Public Class RemoteComputerInfoControl
                 rdInformation.CloseServer()
 
                 ' Both panels are hidden before items are added, so the list is visible.
-                ThreadTSScanPanels(False, False, iCallCount)
+                ThreadTSScanPanels(False, False, generation)
 
                 'Gather all of the information from the info object
                 Dim s As SessionInformation
@@ -306,13 +306,13 @@ Public Class RemoteComputerInfoControl
                         lvi.SubItems.Add(IIf(s.LogonTime <> Nothing, s.LogonTime.ToString("MM/dd/yyyy h:mm:sst"), "-"))
                         lvi.SubItems.Add(s.ClientName)
 
-                        ThreadAddListViewItem(Me.ListViewTSEnumeration, lvi, iCallCount)
+                        ThreadAddListViewItem(Me.ListViewTSEnumeration, lvi, generation)
 
                     Next
 
                 Else
 
-                    ThreadTSScanPanels(True, False, iCallCount)
+                    ThreadTSScanPanels(True, False, generation)
 
                 End If
 
@@ -321,13 +321,13 @@ Public Class RemoteComputerInfoControl
                 Try
                     ' ThreadAbortException is raised again at the end of this handler, so after
                     ' the Finally block the outer handler catches it as well.
-                    ThreadTSScanPanels(True, False, iCallCount)
+                    ThreadTSScanPanels(True, False, generation)
                 Catch ex As Exception
                 End Try
 
             Catch ex2 As Exception
 
-                ThreadTSScanPanels(True, False, iCallCount)
+                ThreadTSScanPanels(True, False, generation)
 
             Finally
 
@@ -349,13 +349,13 @@ Public Class RemoteComputerInfoControl
         Catch ex1 As ThreadAbortException
 
             Try
-                ThreadTSScanPanels(True, False, iCallCount)
+                ThreadTSScanPanels(True, False, generation)
             Catch ex As Exception
             End Try
 
         Catch ex As Exception
 
-            ThreadTSScanPanels(True, False, iCallCount)
+            ThreadTSScanPanels(True, False, generation)
 
         End Try
 
@@ -363,7 +363,7 @@ Public Class RemoteComputerInfoControl
 
     Private Sub PingServer()
 
-        Dim iCallCount As Integer = _threadInvokeCount
+        Dim generation As Integer = _scanGeneration
 
         Try
 
@@ -389,23 +389,23 @@ Public Class RemoteComputerInfoControl
 
                         Case IPStatus.Success
                             ' Round trips of 0 or 1 ms show as "<1 ms".
-                            ThreadSetText(Me.LabelLastResponseTime, IIf(reply.RoundtripTime <= 1, "<1", reply.RoundtripTime) & " ms", iCallCount)
+                            ThreadSetText(Me.LabelLastResponseTime, IIf(reply.RoundtripTime <= 1, "<1", reply.RoundtripTime) & " ms", generation)
                             _pingSuccesses += 1
 
                         Case IPStatus.TimedOut
-                            ThreadSetText(Me.LabelLastResponseTime, "Timed Out", iCallCount)
+                            ThreadSetText(Me.LabelLastResponseTime, "Timed Out", generation)
 
                         Case IPStatus.TimeExceeded, IPStatus.TtlExpired
-                            ThreadSetText(Me.LabelLastResponseTime, "TTL Expired", iCallCount)
+                            ThreadSetText(Me.LabelLastResponseTime, "TTL Expired", generation)
 
                         Case IPStatus.BadDestination, IPStatus.BadHeader, IPStatus.BadOption, IPStatus.BadRoute
-                            ThreadSetText(Me.LabelLastResponseTime, "Bad Ping", iCallCount)
+                            ThreadSetText(Me.LabelLastResponseTime, "Bad Ping", generation)
 
                         Case IPStatus.DestinationHostUnreachable, IPStatus.DestinationNetworkUnreachable _
                           , IPStatus.DestinationPortUnreachable, IPStatus.DestinationProtocolUnreachable _
                           , IPStatus.DestinationProtocolUnreachable, IPStatus.DestinationScopeMismatch _
                           , IPStatus.DestinationUnreachable
-                            ThreadSetText(Me.LabelLastResponseTime, "Unreachable", iCallCount)
+                            ThreadSetText(Me.LabelLastResponseTime, "Unreachable", generation)
 
                         Case Else
                             ' Any other status is shown as "Error" by the handler below.
@@ -418,18 +418,18 @@ Public Class RemoteComputerInfoControl
                     ' "Error".
                     Throw
                 Catch ex As Exception
-                    ThreadSetText(Me.LabelLastResponseTime, "Error", iCallCount)
+                    ThreadSetText(Me.LabelLastResponseTime, "Error", generation)
                 Finally
                     ' A new Ping object is created and disposed on every pass.
                     If pinger IsNot Nothing Then pinger.Dispose()
                     pinger = Nothing
                 End Try
 
-                ThreadSetText(Me.LabelSuccessfulPings, _pingSuccesses & " / " & _pingAttempts, iCallCount)
+                ThreadSetText(Me.LabelSuccessfulPings, _pingSuccesses & " / " & _pingAttempts, generation)
                 If _pingAttempts > 0 Then
                     ' Example: 10 attempts with 7 successes gives (10 - 7) / 10 * 100 = 30%. The
                     ' division is floating point, and CInt rounds to the nearest integer.
-                    ThreadSetText(Me.LabelPacketLoss, CInt((_pingAttempts - _pingSuccesses) / _pingAttempts * 100) & "%", iCallCount)
+                    ThreadSetText(Me.LabelPacketLoss, CInt((_pingAttempts - _pingSuccesses) / _pingAttempts * 100) & "%", generation)
                 End If
 
                 'Sleep for 2 seconds, minus execution time:
@@ -455,32 +455,32 @@ Public Class RemoteComputerInfoControl
 
     End Sub
 
-    Private Sub ThreadTSScanPanels(ByVal errorVisible As Boolean, ByVal scanningVisible As Boolean, ByVal threadCount As Integer)
+    Private Sub ThreadTSScanPanels(ByVal errorVisible As Boolean, ByVal scanningVisible As Boolean, ByVal generation As Integer)
 
         On Error Resume Next
 
         ' Invoke runs the change synchronously on the UI thread. On Error Resume Next drops an
         ' update that cannot be invoked instead of ending the worker.
-        PanelError.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelError, errorVisible, threadCount})
-        PanelScanning.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelScanning, scanningVisible, threadCount})
+        PanelError.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelError, errorVisible, generation})
+        PanelScanning.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelScanning, scanningVisible, generation})
 
     End Sub
 
-    Private Sub ThreadTSScanPanelsElevateNeeded(ByVal threadCount As Integer)
+    Private Sub ThreadTSScanPanelsElevateNeeded(ByVal generation As Integer)
 
         On Error Resume Next
 
-        PanelError.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelError, False, threadCount})
-        PanelScanning.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelScanning, False, threadCount})
-        PanelVistaUAC.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelVistaUAC, True, threadCount})
+        PanelError.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelError, False, generation})
+        PanelScanning.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelScanning, False, generation})
+        PanelVistaUAC.Invoke(New DelegateInvokeTSScanPanel(AddressOf InvokeTSScanPanel), New Object() {PanelVistaUAC, True, generation})
 
     End Sub
 
-    Private Delegate Sub DelegateInvokeTSScanPanel(ByRef myPanel As Panel, ByVal isVisible As Boolean, ByVal threadCount As Integer)
-    Private Sub InvokeTSScanPanel(ByRef myPanel As Panel, ByVal panelVisible As Boolean, ByVal threadCount As Integer)
+    Private Delegate Sub DelegateInvokeTSScanPanel(ByRef myPanel As Panel, ByVal isVisible As Boolean, ByVal generation As Integer)
+    Private Sub InvokeTSScanPanel(ByRef myPanel As Panel, ByVal panelVisible As Boolean, ByVal generation As Integer)
 
         ' Callbacks from an older scan are ignored.
-        If threadCount = _threadInvokeCount Then
+        If generation = _scanGeneration Then
             If panelVisible Then
                 myPanel.Enabled = True
                 myPanel.Visible = True
@@ -495,73 +495,73 @@ Public Class RemoteComputerInfoControl
 
     End Sub
 
-    Private Sub ThreadTSSDisableAllButtons(ByVal threadCount As Integer)
+    Private Sub ThreadTSSDisableAllButtons(ByVal generation As Integer)
 
         On Error Resume Next
 
         ' Refresh is disabled along with the session actions.
-        ButtonDisconnect.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonDisconnect, threadCount})
-        ButtonLogoff.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonLogoff, threadCount})
-        ButtonRefresh.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonRefresh, threadCount})
-        ButtonSendMessage.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonSendMessage, threadCount})
+        ButtonDisconnect.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonDisconnect, generation})
+        ButtonLogoff.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonLogoff, generation})
+        ButtonRefresh.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonRefresh, generation})
+        ButtonSendMessage.Invoke(New DelegateInvokeTSSDisableButton(AddressOf InvokeTSSDisableButton), New Object() {ButtonSendMessage, generation})
 
     End Sub
 
-    Private Delegate Sub DelegateInvokeTSSDisableButton(ByRef myButton As Button, ByVal threadCount As Integer)
-    Private Sub InvokeTSSDisableButton(ByRef myButton As Button, ByVal threadCount As Integer)
+    Private Delegate Sub DelegateInvokeTSSDisableButton(ByRef myButton As Button, ByVal generation As Integer)
+    Private Sub InvokeTSSDisableButton(ByRef myButton As Button, ByVal generation As Integer)
 
-        If threadCount = _threadInvokeCount Then
+        If generation = _scanGeneration Then
             myButton.Enabled = False
         End If
 
     End Sub
 
-    Private Sub ThreadClearListViewItems(ByRef targetControl As ListView, ByVal threadCount As Integer)
+    Private Sub ThreadClearListViewItems(ByRef targetControl As ListView, ByVal generation As Integer)
 
         On Error Resume Next
 
-        targetControl.Invoke(New DelegateInvokeClearListViewItems(AddressOf InvokeClearListViewItems), New Object() {targetControl, threadCount})
+        targetControl.Invoke(New DelegateInvokeClearListViewItems(AddressOf InvokeClearListViewItems), New Object() {targetControl, generation})
 
     End Sub
 
-    Private Delegate Sub DelegateInvokeClearListViewItems(ByRef targetControl As ListView, ByVal threadCount As Integer)
-    Private Sub InvokeClearListViewItems(ByRef targetControl As ListView, ByVal threadCount As Integer)
+    Private Delegate Sub DelegateInvokeClearListViewItems(ByRef targetControl As ListView, ByVal generation As Integer)
+    Private Sub InvokeClearListViewItems(ByRef targetControl As ListView, ByVal generation As Integer)
 
-        If threadCount = _threadInvokeCount Then
+        If generation = _scanGeneration Then
             targetControl.Items.Clear()
         End If
 
     End Sub
 
-    Private Sub ThreadAddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal threadCount As Integer)
+    Private Sub ThreadAddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal generation As Integer)
 
         On Error Resume Next
 
-        targetControl.Invoke(New DelegateAddListViewItem(AddressOf AddListViewItem), New Object() {targetControl, lvi, threadCount})
+        targetControl.Invoke(New DelegateAddListViewItem(AddressOf AddListViewItem), New Object() {targetControl, lvi, generation})
 
     End Sub
 
-    Private Delegate Sub DelegateAddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal threadCount As Integer)
-    Private Sub AddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal threadCount As Integer)
+    Private Delegate Sub DelegateAddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal generation As Integer)
+    Private Sub AddListViewItem(ByRef targetControl As ListView, ByVal lvi As ListViewItem, ByVal generation As Integer)
 
-        If threadCount = _threadInvokeCount Then
+        If generation = _scanGeneration Then
             targetControl.Items.Add(lvi)
         End If
 
     End Sub
 
-    Private Sub ThreadSetText(ByRef targetControl As Control, ByVal newText As String, ByVal threadCount As Integer)
+    Private Sub ThreadSetText(ByRef targetControl As Control, ByVal newText As String, ByVal generation As Integer)
 
         On Error Resume Next
 
-        targetControl.Invoke(New DelegateInvokeSetText(AddressOf InvokeSetText), New Object() {targetControl, newText, threadCount})
+        targetControl.Invoke(New DelegateInvokeSetText(AddressOf InvokeSetText), New Object() {targetControl, newText, generation})
 
     End Sub
 
-    Private Delegate Sub DelegateInvokeSetText(ByRef targetControl As Control, ByVal newText As String, ByVal threadCount As Integer)
-    Private Sub InvokeSetText(ByRef targetControl As Control, ByVal newText As String, ByVal threadCount As Integer)
+    Private Delegate Sub DelegateInvokeSetText(ByRef targetControl As Control, ByVal newText As String, ByVal generation As Integer)
+    Private Sub InvokeSetText(ByRef targetControl As Control, ByVal newText As String, ByVal generation As Integer)
 
-        If threadCount = _threadInvokeCount Then
+        If generation = _scanGeneration Then
             targetControl.Text = newText
         End If
 
@@ -583,8 +583,8 @@ Public Class RemoteComputerInfoControl
         ' generation number is reused, so the ping thread and network labels keep updating.
         If (_sessionThread Is Nothing OrElse Not _sessionThread.IsAlive) _
         AndAlso (_scanThread Is Nothing OrElse Not _scanThread.IsAlive) Then
-            ThreadClearListViewItems(Me.ListViewTSEnumeration, _threadInvokeCount)
-            ThreadTSScanPanels(False, True, _threadInvokeCount)
+            ThreadClearListViewItems(Me.ListViewTSEnumeration, _scanGeneration)
+            ThreadTSScanPanels(False, True, _scanGeneration)
             _sessionThread = New Threading.Thread(New ThreadStart(AddressOf ScanTerminalServerSessions)) With {.IsBackground = True}
             _sessionThread.Start()
         End If
