@@ -108,13 +108,13 @@ Public Class RemoteComputerInfoDialog
         ' The alternate credentials box starts checked whenever the control already holds a
         ' username.
         dialogLastAltCreds = CBool(IIf(dialogLastUsername = "", False, True))
-        Dim cred As Boolean
+        Dim retry As Boolean
         Dim uac As Boolean = False
         Dim connectRD As Boolean = False
-        cred = False
+        retry = False
 
         Do
-            cred = False
+            retry = False
             ' A new prompt is built on each pass, filled with the last values entered.
             Dim newCompScan As NewComputerInput = New NewComputerInput(dialogLastComputerName, dialogLastPort, dialogLastAltCreds, dialogLastUsername, dialogLastPassword, "", False)
 
@@ -147,7 +147,7 @@ Public Class RemoteComputerInfoDialog
 
                                 If connectRD = False Then
                                     'Cancel button was clicked on UAC prompt.  The user wanted to display the reconnect dialog with the same options because a mispress on their part.
-                                    cred = True
+                                    retry = True
                                 End If
                             End If
                         Catch uacEx As Vista.UACDetectException
@@ -166,17 +166,17 @@ Public Class RemoteComputerInfoDialog
 
                         If uac = False Then
                             ' True comes back on a failed logon, which repeats the loop.
-                            cred = Reset(newCompScan.TextBoxUsername.Text, newCompScan.TextBoxPassword.Text, newCompScan.TextBoxComputerName.Text.Trim(), Convert.ToInt32(newCompScan.NumericUpDownPort.Value))
+                            retry = Reset(newCompScan.TextBoxUsername.Text, newCompScan.TextBoxPassword.Text, newCompScan.TextBoxComputerName.Text.Trim(), Convert.ToInt32(newCompScan.NumericUpDownPort.Value))
                         ElseIf connectRD Then
                             'The elevated instance takes over
-                            cred = False
+                            retry = False
 
-                            ' cred stays False, so the loop ends and True is returned after the
+                            ' retry stays False, so the loop ends and True is returned after the
                             ' form has closed.
                             Me.Close()
                         Else
                             'Elevation was cancelled; ask again
-                            cred = True
+                            retry = True
                         End If
                     Else
                         'Scan using current credentials
@@ -185,13 +185,13 @@ Public Class RemoteComputerInfoDialog
                 Else
                     ' The check runs after trimming, so only inner spaces are rejected.
                     MessageBox.Show("Computer name cannot be blank and cannot contain whitespace", "Remote Computer Information", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    cred = True
+                    retry = True
                 End If
             Else
                 '"Cancel" was clicked or close button.  We can do nothing.
                 Return False
             End If
-        Loop While cred
+        Loop While retry
 
         Return True
     End Function
