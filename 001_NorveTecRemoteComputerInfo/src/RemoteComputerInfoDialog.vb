@@ -110,7 +110,7 @@ Public Class RemoteComputerInfoDialog
         dialogLastAltCreds = CBool(IIf(dialogLastUsername = "", False, True))
         Dim retry As Boolean
         Dim uac As Boolean = False
-        Dim connectRD As Boolean = False
+        Dim elevatedStarted As Boolean = False
         retry = False
 
         Do
@@ -127,7 +127,7 @@ Public Class RemoteComputerInfoDialog
                         Try
                             If Vista.DetectUAC.IsVista() AndAlso Vista.DetectUAC.IsUACEnabled() Then
                                 'On Vista with UAC enabled, we're going to re-launch as administrator instead of actually switching security tokens.
-                                connectRD = True
+                                elevatedStarted = True
                                 uac = True
 
                                 Dim eleUAC As Process = New Process
@@ -142,10 +142,10 @@ Public Class RemoteComputerInfoDialog
                                 Catch ex As System.ComponentModel.Win32Exception
                                     ' No elevated instance runs: the user declined the elevation
                                     ' prompt, or rdrci.exe could not be started.
-                                    connectRD = False
+                                    elevatedStarted = False
                                 End Try
 
-                                If connectRD = False Then
+                                If elevatedStarted = False Then
                                     'Cancel button was clicked on UAC prompt.  The user wanted to display the reconnect dialog with the same options because a mispress on their part.
                                     retry = True
                                 End If
@@ -167,7 +167,7 @@ Public Class RemoteComputerInfoDialog
                         If uac = False Then
                             ' True comes back on a failed logon, which repeats the loop.
                             retry = Reset(newCompScan.TextBoxUsername.Text, newCompScan.TextBoxPassword.Text, newCompScan.TextBoxComputerName.Text.Trim(), Convert.ToInt32(newCompScan.NumericUpDownPort.Value))
-                        ElseIf connectRD Then
+                        ElseIf elevatedStarted Then
                             'The elevated instance takes over
                             retry = False
 
