@@ -17,8 +17,8 @@ Public Class EXEStart
                 Dim RemoteComputerInfoDialogInst As New RemoteComputerInfoDialog
                 RemoteComputerInfoDialogInst.ShowDialog()
             ElseIf My.Application.CommandLineArgs.Count = 2 Then
-                sComputer = My.Application.CommandLineArgs.Item(0).ToString
-                iPort = Integer.Parse(My.Application.CommandLineArgs.Item(1).ToString)
+                sComputer = My.Application.CommandLineArgs.Item(0)
+                iPort = Integer.Parse(My.Application.CommandLineArgs.Item(1))
                 Dim RemoteComputerInfoDialogInst As New RemoteComputerInfoDialog(sComputer, iPort)
                 RemoteComputerInfoDialogInst.ShowDialog()
             Else
